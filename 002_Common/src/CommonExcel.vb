@@ -409,24 +409,25 @@ Public Class CommonExcel
     ''' <summary>
     ''' Releases the sheet, then the workbook (saving changes), then quits Excel. Each reference is
     ''' set to Nothing, so repeated calls do nothing. The forced collection frees leftover COM
-    ''' wrappers so the Excel process can exit.
+    ''' wrappers so the Excel process can exit. Only COM objects are released (the stand-in's
+    ''' objects are plain .NET objects, which ReleaseComObject refuses).
     ''' </summary>
     Private Sub subClear()
         If Not IsNothing(wsSheet) Then
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(wsSheet)
+            If System.Runtime.InteropServices.Marshal.IsComObject(wsSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(wsSheet)
             wsSheet = Nothing
         End If
         ' Excelブックのクローズ
         If Not IsNothing(wbXlsbook) Then
             wbXlsbook.Close(True)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(wbXlsbook)
+            If System.Runtime.InteropServices.Marshal.IsComObject(wbXlsbook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(wbXlsbook)
             wbXlsbook = Nothing
         End If
 
         ' Excelアプリケーションのクローズ
         If Not IsNothing(appXls) Then
             appXls.Quit()
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(appXls)
+            If System.Runtime.InteropServices.Marshal.IsComObject(appXls) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(appXls)
             appXls = Nothing
         End If
 

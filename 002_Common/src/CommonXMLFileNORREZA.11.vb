@@ -721,72 +721,15 @@ Partial Public Class CommonXMLFileNORREZA
 
 
     '2017/05/08 #10010 Data Version -- Start
-    Private Const C_VERSION_SQL As String = "SELECT MB1.VER_XSD AS VER_XSD," &
-                                            "MB1.VER_SUBSTANCE_LIST AS VER_SUBSTANCE_LIST," &
-                                            "MB1.VER_TOOL AS VER_TOOL," &
-                                            "MB1.VER_ALL AS VER_ALL " &
-                                            "FROM M_VERSION MB1," &
-                                            "(SELECT MAX(VER_ALL) AS VER_ALL " &
-                                            "FROM M_VERSION) MB2 " &
-                                            "WHERE MB1.VER_ALL = MB2.VER_ALL"
     '2017/05/08 #10010 Data Version -- End
 
     '20170428 #10527 Material Name -- START
-    Private Const C_MATLST_SQL As String = "SELECT " &
-                                            "MATERIAL_APP_NAME_E " &
-                                            "    , MATERIAL_APP_NAME_J " &
-                                            "    , MATERIAL_APP_NAME_C " &
-                                            "    , CLASS_SYMBOL_E " &
-                                            "    , CLASS_SYMBOL_J " &
-                                            "    , CLASS_SYMBOL_C " &
-                                            "    , MATERIAL_ID " &
-                                            "    , CLASS_ID " &
-                                            "    , IEC_MATERIAL_ID " &
-                                            " FROM M_MATERIAL_LIST "
     '20170428 #10527 Material Name -- END
 
-    Private Const C_SUBSTANCE_SQL As String = "SELECT " &
-                                              "CHEMICAL_CD " &
-                                              "       , SUBSTANCE_NAME_E " &
-                                              "       , SUBSTANCE_NAME_J " &
-                                              "       , SUBSTANCE_NAME_C " &
-                                              "       , USAGE_CONDITION_03 " &
-                                              "       , USAGE_CONDITION_04 " &
-                                              "       , USAGE_CONDITION_05 " &
-                                              "       , USAGE_CONDITION_06 " &
-                                              "       , USAGE_CONDITION_07 " &
-                                              "    FROM M_SUBSTANCE "
 
     '20170126 #57617の調査と対応 -- START
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID " &
-                                                "      , USE_ID " &
-                                                "      , DESCRIPTION " &
-                                                "      , DISPLAY_STRING " &
-                                                "      , USE_NAME_E " &
-                                                "      , USE_NAME_J " &
-                                                "      , USE_NAME_C " &
-                                                "      , APP_TYPE " &
-                                                "      , EFFECTIVE_DATE " &
-                                                "      , TERM_DATE " &
-                                                "      , JAMP_DESCRIPTION " &
-                                                "      , CATEGORY " &
-                                                "      , FLAG_HG " &
-                                                "      , FLAG_CD " &
-                                                "      , FLAG_PB " &
-                                                "      , FLAG_CR " &
-                                                "      , FLAG_PBB " &
-                                                "      , FLAG_PBDE " &
-                                                "      , FLAG_1 " &
-                                                "      , FLAG_2 " &
-                                                "      , FLAG_3 " &
-                                                "      , FLAG_4 " &
-                                                "    FROM M_USE_LIST "
     '20170126 #57617の調査と対応 -- END
 
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID " &
-                                                "   , REGULATION_ABB " &
-                                                "   , REGULATION_VER" &
-                                                " FROM M_REGULATION "
 
     ''2017/05/08 変数定数化
     ''2017/05/08 #10010 Data Version

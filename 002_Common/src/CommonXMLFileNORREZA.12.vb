@@ -12,58 +12,6 @@ Partial Public Class CommonXMLFileNORREZA
 #Region "定数"
 
 #Region "SQL"
-    ''' <summary>Sql:組成情報取得</summary>
-    Private Const C_MATLST_SQL As String = "SELECT " _
-    & "MATERIAL_APP_NAME_E " _
-    & "    , MATERIAL_APP_NAME_J " _
-    & "    , MATERIAL_APP_NAME_C " _
-    & "    , CLASS_SYMBOL_E " _
-    & "    , CLASS_SYMBOL_J " _
-    & "    , CLASS_SYMBOL_C " _
-    & "    , MATERIAL_ID " _
-    & "    , CLASS_ID " _
-    & "    , IEC_MATERIAL_ID " _
-    & " FROM M_MATERIAL_LIST "
-
-    ''' <summary>Sql:物質情報取得</summary>
-    Private Const C_SUBSTANCE_SQL As String = "SELECT " _
-    & "CHEMICAL_CD " _
-    & "       , SUBSTANCE_NAME_E " _
-    & "       , SUBSTANCE_NAME_J " _
-    & "       , SUBSTANCE_NAME_C " _
-    & "       , USAGE_CONDITION_03 " _
-    & "       , USAGE_CONDITION_04 " _
-    & "       , USAGE_CONDITION_05 " _
-    & "       , USAGE_CONDITION_06 " _
-    & "       , USAGE_CONDITION_07 " _
-    & "    FROM M_SUBSTANCE "
-
-
-    ''' <summary>Sql:発行物質取得</summary>
-    Private Const C_USELIST_SQL As String = " SELECT " _
-    & "REGULATION_ID " _
-    & "      , USE_ID " _
-    & "      , DESCRIPTION " _
-    & "      , DISPLAY_STRING " _
-    & "      , USE_NAME_E " _
-    & "      , USE_NAME_J " _
-    & "      , USE_NAME_C " _
-    & "      , APP_TYPE " _
-    & "      , EFFECTIVE_DATE " _
-    & "      , TERM_DATE " _
-    & "      , JAMP_DESCRIPTION " _
-    & "      , CATEGORY " _
-    & "      , FLAG_HG " _
-    & "      , FLAG_CD " _
-    & "      , FLAG_PB " _
-    & "      , FLAG_CR " _
-    & "      , FLAG_PBB " _
-    & "      , FLAG_PBDE " _
-    & "      , FLAG_1 " _
-    & "      , FLAG_2 " _
-    & "      , FLAG_3 " _
-    & "      , FLAG_4 " _
-    & "    FROM M_USE_LIST "
 
 #End Region
 

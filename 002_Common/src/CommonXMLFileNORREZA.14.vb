@@ -12,57 +12,6 @@ Imports Common.CommonDataSet
 
 Partial Public Class CommonXMLFileNORREZA
 
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID " & _
-                                     "      , USE_ID " & _
-                                     "      , DESCRIPTION " & _
-                                     "      , DISPLAY_STRING " & _
-                                     "      , USE_NAME_E " & _
-                                     "      , USE_NAME_J " & _
-                                     "      , USE_NAME_C " & _
-                                     "      , APP_TYPE " & _
-                                     "      , EFFECTIVE_DATE " & _
-                                     "      , TERM_DATE " & _
-                                     "      , JAMP_DESCRIPTION " & _
-                                     "      , CATEGORY " & _
-                                     "      , FLAG_HG " & _
-                                     "      , FLAG_CD " & _
-                                     "      , FLAG_PB " & _
-                                     "      , FLAG_CR " & _
-                                     "      , FLAG_PBB " & _
-                                     "      , FLAG_PBDE " & _
-                                     "      , FLAG_1 " & _
-                                     "      , FLAG_2 " & _
-                                     "      , FLAG_3 " & _
-                                     "      , FLAG_4 " & _
-                                     "    FROM M_USE_LIST "
-    ''' <summary>
-    ''' Selects only the substances with type 'G' and code 'SG003'. These are used for report ID
-    ''' "00007".
-    ''' </summary>
-    Private Const C_AREA_SUBSTANCE As String = " SELECT CHEMICAL_TYPE " & _
-                                        "     , CHEMICAL_CD " & _
-                                        "     , CAS_NO " & _
-                                        "     , METAL_CONVERSION" & _
-                                        " FROM M_AREA_SUBSTANCE " & _
-                                        " WHERE " & _
-                                        " CHEMICAL_TYPE = 'G' AND CHEMICAL_CD= 'SG003' "
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID " & _
-                                    "   , REGULATION_ABB " & _
-                                    "   , REGULATION_VER" & _
-                                    " FROM M_REGULATION "
-    ''' <summary>
-    ''' YN_FALG is the column name as stored, and the lookups below use the same spelling.
-    ''' </summary>
-    Private Const C_CON_USEYN_SQL As String = " SELECT USE_ID " & _
-                                    "   , YN_FALG " & _
-                                    "   , AREA_ID " & _
-                                    "   , NS_REPORT_ID" & _
-                                    " FROM M_CONV_USE_YN "
-
-    Private Const C_CON_USE_SQL As String = " SELECT REGULATION_ID " & _
-                                    " , USE_ID " & _
-                                    " , JGP_USE" & _
-                                    " FROM M_CONV_USE "
 
     ''' <summary>
     ''' Builds the IEC 62474 regulation rows for one product from its 600 and 700 rows, sets the

@@ -11,10 +11,6 @@ Imports Common.CommonDataSet
 
 Partial Public Class CommonXMLFileNORREZA
 
-    'SQL文
-    Private Const C_VERSION_SQL As String = "SELECT MB1.VER_XSD AS VER_XSD,MB1.VER_SUBSTANCE_LIST AS VER_SUBSTANCE_LIST,MB1.VER_TOOL AS VER_TOOL,MB1.VER_ALL AS VER_ALL" & _
-                                    " FROM M_VERSION MB1,(SELECT MAX(VER_ALL) AS VER_ALL FROM M_VERSION) MB2" & _
-                                    " WHERE MB1.VER_ALL = MB2.VER_ALL"
 
     '行コード：200
 
@@ -606,8 +602,8 @@ Partial Public Class CommonXMLFileNORREZA
             End If
 
             ' WriteFullEndElement closes the innermost open element. Each section writer above
-            ' must leave its own elements balanced for this to close BusinessInfo, so that
-            ' ToolNameVersionID lands directly under Main.
+            ' must leave its own elements balanced for this to close Product (left open by
+            ' funcblnSetProductInfo), so that ToolNameVersionID lands directly under Main.
             wtWriter.WriteFullEndElement()
 
             'ToolNameVersionIDを書込み先XMLファイルに書込む

@@ -323,7 +323,7 @@ Partial Public Class CommonXMLFileNORREZA
             wtWriter.WriteFullEndElement()  'End "RequestCompany"
 
             ' BusinessInfo and Main stay open after this. The approver writer for a new file
-            ' closes both.
+            ' closes BusinessInfo.
             wtWriter.WriteEndElement()  'End "Request"
 
             blnRtn = True
@@ -551,9 +551,9 @@ Partial Public Class CommonXMLFileNORREZA
     ''' <remarks></remarks>
     Private Shared Function funcblnSetConfirmerInfo(ByRef wtWriter As XmlTextWriter, struPublisherData As struPublisherInfo, struConfirmerData As struConfirmerInfo, ByRef strMsg As String) As Boolean
         ' Writes P_Response for a new file in the order Authorizer, Contact, SupplyCompany,
-        ' then closes P_Response, BusinessInfo and Main. It must be the last section written,
-        ' with BusinessInfo and Main still open. The update path edits in place and keeps
-        ' whatever order the file already has.
+        ' then closes P_Response and BusinessInfo. Main stays open for Product and
+        ' ToolNameVersionID. It must be the last BusinessInfo section written. The update
+        ' path edits in place and keeps whatever order the file already has.
         CommonLog.Loggers.Out().Info("funcblnSetConfirmerInfo(XmlTextWriter,struPublisherInfo,struConfirmerInfo,String) start")
         Dim blnRtn As Boolean = False
 
@@ -624,7 +624,6 @@ Partial Public Class CommonXMLFileNORREZA
             '====================================================================================================
             wtWriter.WriteEndElement()  'End "P_Response"
             wtWriter.WriteEndElement()  'End "BusinessInfo"
-            wtWriter.WriteEndElement()  'End "Main"
 
             blnRtn = True
         Catch ex As Exception
