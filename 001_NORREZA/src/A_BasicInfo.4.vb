@@ -9,7 +9,19 @@ Partial Public Class A_BasicInfo
     Inherits System.Windows.Forms.Form
 
 #Region "Const"
-
+    'BasicSpread の列番号（名前の末尾の数字）
+    Private Const c_intCol_CheckData_0 As Integer = 0
+    Private Const c_intCol_ProductNm_4 As Integer = 4
+    Private Const c_intCol_STATUS_17 As Integer = 17
+    Private Const c_intCol_Warinig_20 As Integer = 20
+    Private Const c_intCol_TempFullNm_21 As Integer = 21
+    Private Const c_intCol_PreviousStatus_22 As Integer = 22
+    Private Const c_intCol_RFStatus_27 As Integer = 27
+    'ステータス値
+    Private Const c_strRFSTATUS_2 As String = "2"
+    Private Const c_strPSTATUS_3 As String = "3"
+    Private Const c_STR_ZERO As String = "0"
+    Private Const c_STR_ONE As String = "1"
 #End Region
 
 #Region "フォーム関連"

@@ -146,6 +146,7 @@ Partial Public Class A_BasicInfo
                 ' already end with one.
                 sqlite = New SQLiteDBHelper(CommonUtils.P_strDataPath & CommonUtils.P_strDbName)
                 sqlite.subOpenDB()
+                dtbAreaDB = New DataTable
                 sqlite.subExecuteDataTable(C_IRAGET_SQL, Nothing, dtbAreaDB)
                 ' DataTable.Copy copies both schema and rows, so blanking AREA_ID (column 0) here
                 ' leaves dtbAreaDB unchanged. dtbAreaChk keeps only the three names of each area.

@@ -31,6 +31,14 @@ Partial Public Class A_Compounding
         VER = 8
     End Enum
 
+    'バージョン比較結果（A_BasicInfo.funcVerChk と同じ値）
+    Private Enum ENM_VerCheck
+        Smaller = -1
+        EQUAL = 0
+        Bigger = 1
+        Invalid = 2
+    End Enum
+
 #End Region
 
 #Region "＜リスト編集・明細・リンクのフォームサイズ取得＞"

@@ -5,178 +5,146 @@ Imports System.Drawing.Printing
 Partial Public Class A_IngredientInfo
     Inherits System.Windows.Forms.Form
 
-#Region "変数"
-
-    'Link
-    Private strRegulationInfo As String
-    '画面遷移用データセット
-    'バージョン
-    Private strVer As String
-    '一時保存パス
-    Private strTempPath As String
-    '商品番号
-    Private strProductNo As String
-    '商品名
-    Private strProductName As String
-    '決定時の商品名
-    Private streDecisionTime As String
-    '規制パターン決定時の商品名
-    Private strRegulationDecisionTime As String
-    '規制対象与否判断
-    Private strRegulationContentJudge As String
-    '対象エリア
-    Private dtbArea As DataTable
-    '重量
-    Private decWeight As String
-    '単位
-    Private strWeightUnit As String
-    '入力状態
-    Private strInputState As String
-    '調達可能化
-    Private blnCompounding As Boolean
-
-#End Region
-
 #Region "プロパティー"
 
     Public Property P_strRegulationInfo() As String
         Get
-            Return strRegulationInfo
+            Return _strRegulationInfo
         End Get
         Set(ByVal value As String)
-            strRegulationInfo = value
+            _strRegulationInfo = value
         End Set
     End Property
 
     'バージョン
     Public Property P_strVer() As String
         Get
-            Return strVer
+            Return _strVer
         End Get
         Set(ByVal value As String)
-            strVer = value
+            _strVer = value
         End Set
     End Property
 
     '一時保存パス
     Public Property P_strTempPath() As String
         Get
-            Return strTempPath
+            Return _strTempPath
         End Get
         Set(ByVal value As String)
-            strTempPath = value
+            _strTempPath = value
         End Set
     End Property
 
     '商品番号
     Public Property P_strProductNo() As String
         Get
-            Return strProductNo
+            Return _strProductNo
         End Get
         Set(ByVal value As String)
-            strProductNo = value
+            _strProductNo = value
         End Set
     End Property
 
     '商品名
     Public Property P_strProductName() As String
         Get
-            Return strProductName
+            Return _strProductName
         End Get
         Set(ByVal value As String)
-            strProductName = value
+            _strProductName = value
         End Set
     End Property
 
     '商品名
     Public Property P_strDecisionTime() As String
         Get
-            Return streDecisionTime
+            Return _streDecisionTime
         End Get
         Set(ByVal value As String)
-            streDecisionTime = value
+            _streDecisionTime = value
         End Set
     End Property
 
     '規制パターン決定時の商品名
     Public Property P_strRegulationDecisionTime() As String
         Get
-            Return strRegulationDecisionTime
+            Return _strRegulationDecisionTime
         End Get
         Set(ByVal value As String)
-            strRegulationDecisionTime = value
+            _strRegulationDecisionTime = value
         End Set
     End Property
 
     '規制対象与否判断
     Public Property P_strRegulationContentJudge() As String
         Get
-            Return strRegulationContentJudge
+            Return _strRegulationContentJudge
         End Get
         Set(ByVal value As String)
-            strRegulationContentJudge = value
+            _strRegulationContentJudge = value
         End Set
     End Property
 
     '商品重量
     Public Property P_strProductMass() As String
         Get
-            Return strProductMass
+            Return _strProductMass
         End Get
         Set(ByVal value As String)
-            strProductMass = value
+            _strProductMass = value
         End Set
     End Property
 
     '対象エリア
     Public Property P_dtbArea() As DataTable
         Get
-            Return dtbArea
+            Return _dtbArea
         End Get
         Set(ByVal value As DataTable)
             ' Keeps a copy, so later changes to the caller's table are not seen here. A value of
             ' Nothing throws when Copy is called.
-            dtbArea = value.Copy
+            _dtbArea = value.Copy
         End Set
     End Property
 
     '重量
     Public Property P_decWeight() As String
         Get
-            Return decWeight
+            Return _decWeight
         End Get
         Set(ByVal value As String)
-            decWeight = value
+            _decWeight = value
         End Set
     End Property
 
     '単位
     Public Property P_strWeightUnit() As String
         Get
-            Return strWeightUnit
+            Return _strWeightUnit
         End Get
         Set(ByVal value As String)
-            strWeightUnit = value
+            _strWeightUnit = value
         End Set
     End Property
 
     '入力状態
     Public Property P_strInputState() As String
         Get
-            Return strInputState
+            Return _strInputState
         End Get
         Set(ByVal value As String)
-            strInputState = value
+            _strInputState = value
         End Set
     End Property
 
     '調達可能化
     Public Property P_blnCompounding() As Boolean
         Get
-            Return blnCompounding
+            Return _blnCompounding
         End Get
         Set(ByVal value As Boolean)
-            blnCompounding = value
+            _blnCompounding = value
         End Set
     End Property
 
@@ -217,8 +185,8 @@ Partial Public Class A_IngredientInfo
 
             ' Loading is skipped when there is no temp path. When loading fails, the message is
             ' shown and the load goes on with whatever rows the table already holds.
-            If Not String.IsNullOrWhiteSpace(strTempPath) _
-                    AndAlso Not CommonXMLFileNORREZA.funcblnGetElementInfo(strTempPath, DetailDataSet.IngredientInfoDataTable, strRet) Then
+            If Not String.IsNullOrWhiteSpace(_strTempPath) _
+                    AndAlso Not CommonXMLFileNORREZA.funcblnGetElementInfo(_strTempPath, DetailDataSet.IngredientInfoDataTable, strRet) Then
                 P_FuncMsgDisp(strRet, 0, "")
             End If
 

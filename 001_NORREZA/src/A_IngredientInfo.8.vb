@@ -612,10 +612,4 @@ Partial Public Class A_IngredientInfo
     End Sub
 #End Region
 
-    Public Property P_strVer As String
-    ''' <summary>
-    ''' Held as a String; funcdtbPrintHeader casts it to Decimal to work out the rate.
-    ''' </summary>
-    Public Property P_decWeight As String
-
 End Class

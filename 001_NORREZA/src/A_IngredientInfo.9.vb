@@ -26,8 +26,6 @@ Partial Public Class A_IngredientInfo
     '質量単位
     '併記不可フラグ
 
-    '試料量
-    Public Property P_decWeight As String
     '地域種類
 #End Region
 

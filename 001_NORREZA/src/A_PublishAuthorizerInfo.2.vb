@@ -616,7 +616,7 @@ Partial Public Class A_PublishAuthorizerInfo
 	'* 戻り値   :
 	'* 備考     :
 	'******************************************************************************
-	Private Sub subLoad()
+	Private Sub subLoad() Handles MyBase.Load
 
 		' The start and end lines bracket the whole method. The end line sits in Finally, so it is
 		' written whether loading succeeds or fails.

@@ -448,14 +448,4 @@ Partial Public Class A_PublishAuthorizerInfo
     End Sub
 #End Region
 
-#Region "Property"
-    ''' <summary>
-    ''' Plain auto-properties, separate from the designer fields. They stay Nothing until a caller
-    ''' assigns them.
-    ''' </summary>
-    Public Property P_txt_PublisherName_E As System.Windows.Forms.TextBox
-    Public Property P_txt_PublisherName_L As System.Windows.Forms.TextBox
-
-#End Region
-
 End Class

@@ -5,8 +5,13 @@ Partial Public Class A_Regulation
     Inherits System.Windows.Forms.Form
 
 #Region "定数"
-
-
+    'DB列名
+    Private Const P_STR_NS_REPORT_ID As String = "NS_REPORT_ID"
+    Private Const P_STR_REGULATION_ID As String = "REGULATION_ID"
+    Private Const P_STR_USE_ID As String = "USE_ID"
+    Private Const P_STR_DISPLAY_STRING As String = "DISPLAY_STRING"
+    Private Const P_STR_REGULATION_ABB As String = "REGULATION_ABB"
+    Private Const P_STR_AREA_ID As String = "AREA_ID"
 #End Region
 
 #Region "フィールド"

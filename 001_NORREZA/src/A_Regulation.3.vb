@@ -4,23 +4,6 @@ Partial Public Class A_Regulation
 #Region "定数"
 
     '一時保存
-
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID " & _
-                                              "   , REGULATION_ABB " & _
-                                              "   , REGULATION_VER" & _
-                                              " FROM M_REGULATION "
-
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID " & _
-                                              "      , USE_ID " & _
-                                              "      , DESCRIPTION " & _
-                                              "      , DISPLAY_STRING " & _
-                                              "      , USE_NAME_E " & _
-                                              "      , USE_NAME_J " & _
-                                              "      , USE_NAME_C " & _
-                                              "      , APP_TYPE " & _
-                                              "      , EFFECTIVE_DATE " & _
-                                              "      , TERM_DATE " & _
-                                            "    FROM M_USE_LIST "
 #End Region
 
 #Region "メンバー変数"

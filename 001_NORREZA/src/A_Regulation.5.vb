@@ -19,25 +19,6 @@ Partial Public Class A_Regulation
     '日付フォーマット指定
 
     'カラム名称
-    ''' <summary>
-    ''' Loaded into mdtbReguration on the first check and cached.
-    ''' </summary>
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID " &
-                                             "   , REGULATION_ABB " &
-                                             "   , REGULATION_VER" &
-                                             " FROM M_REGULATION "
-    'クエリーパラメータ(M_USE_LIST)
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID " &
-                                             "      , USE_ID " &
-                                             "      , DESCRIPTION " &
-                                             "      , DISPLAY_STRING " &
-                                             "      , USE_NAME_E " &
-                                             "      , USE_NAME_J " &
-                                             "      , USE_NAME_C " &
-                                             "      , APP_TYPE " &
-                                             "      , EFFECTIVE_DATE " &
-                                             "      , TERM_DATE " &
-                                             "    FROM M_USE_LIST "
 
 #End Region
 

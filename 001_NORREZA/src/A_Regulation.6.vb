@@ -7,6 +7,29 @@ Partial Public Class A_Regulation
     Inherits System.Windows.Forms.Form
 
 #Region "定数"
+    '一覧の列番号（subInitRegulatiojnDataGrid の列番号と同じ）
+    Private Enum RegulationCols As Integer
+        CasNoCol = 0
+        SubstanceCol = 1
+        ConvertCol = 2
+        IECReportCol = 3
+        EachIngredientCol = 3
+        RegulationInfoCol = 4
+        ReportingTresholdCol = 4
+        SubstanceTypeCol = 5
+        ReportApplicationCol = 6
+        ReportingDenominatorCol = 7
+        ContainsCol = 8
+        ContainsRatioCol = 9
+        ContainsAmountCol = 10
+        AmountUnitCol = 11
+        RegulationUsageCol = 12
+        RegulationUseCodeCol = 13
+        UsedPartCol = 14
+        CommentCol = 15
+        NewSchemeChemicalControlID = 16
+        ThresholdValueCol = 17
+    End Enum
 #End Region
 
 #Region "変数"

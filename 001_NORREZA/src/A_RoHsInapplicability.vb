@@ -194,53 +194,6 @@ Partial Public Class A_RoHsInapplicability
     Private Const C_SQL9 As String = "DBP='1' AND 用途コード <> '0001' AND 用途コード <> '0002'"
     Private Const C_SQL10 As String = "DIBP='1' AND 用途コード <> '0001' AND 用途コード <> '0002'"
 
-    'マスタから値取得用SQL
-    Private Const C_MSTGET_SQL As String = "SELECT " & _
-                    " REGULATION_ID         AS 規制コード " & _
-                    ",USE_ID                AS 用途コード " & _
-                    ",DISPLAY_STRING        AS 表示記号 " & _
-                    ",DESCRIPTION           AS 用途コード説明 " & _
-                    ",USE_NAME_E            AS 用途名英 " & _
-                    ",USE_NAME_J            AS 用途名日 " & _
-                    ",USE_NAME_C            AS 用途名中 " & _
-                    ",USE_NAME_1            AS 用途名予備１ " & _
-                    ",USE_NAME_2            AS 用途名予備２ " & _
-                    ",USE_NAME_3            AS 用途名予備３ " & _
-                    ",APP_TYPE              AS 適用除外区分 " & _
-                    ",FLAG_HG               AS HG " & _
-                    ",FLAG_CD               AS CD " & _
-                    ",FLAG_PB               AS PB " & _
-                    ",FLAG_CR               AS CR " & _
-                    ",FLAG_PBB              AS PBB " & _
-                    ",FLAG_PBDE             AS PBDE " & _
-                    ",FLAG_1                AS DEHP " & _
-                    ",FLAG_2                AS BBP " & _
-                    ",FLAG_3                AS DBP " & _
-                    ",FLAG_4                AS DIBP " & _
-                    ",FLAG_5                AS 予備物質５ " & _
-                    ",FLAG_6                AS 予備物質６ " & _
-                    ",FLAG_7                AS 予備物質７ " & _
-                    ",FLAG_8                AS 予備物質８ " & _
-                    ",FLAG_9                AS 予備物質９ " & _
-                    ",FLAG_10               AS 予備物質１０ " & _
-                    ",FLAG_VEHICLE          AS 車両本体 " & _
-                    ",FLAG_PARTS            AS 保守部品 " & _
-                    ",CATEGORY              AS category " & _
-                    ",EFFECTIVE_DATE        AS 発効日 " & _
-                    ",TERM_DATE             AS 期限 " & _
-                    ",SUBSTANCE_GROUP_ID    AS 群コード " & _
-                    ",GROUP_ID              AS グループ " & _
-                    ",EC_NO                 AS EC_Number " & _
-                    ",SUB_NO                AS Sub_No " & _
-                    ",COMMENT               AS 備考 " & _
-                    ",ENTRY_DATE            AS 登録日 " & _
-                    " FROM M_USE_LIST " & _
-                    " WHERE REGULATION_ID ='LR04'"
-
-    '並び順条件
-    Private Const C_MSTGET_SQL_ORDER As String = " ORDER BY " & _
-                               " DISPLAY_STRING"
-
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
