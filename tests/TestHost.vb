@@ -1,0 +1,178 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports Common
+Imports NORREZA
+
+' The program's forms share Shared settings and a per-thread My.Forms: the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Reaches the program the way a person does, behind the date check: the main screen is built and
+''' loaded with the steps subLoading runs after the check, members are reached by name, and modal
+''' dialogs are answered from the test.
+''' </summary>
+Public Module TestHost
+    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>Calls a method of obj (private ones too) by name with the given arguments.</summary>
+    Public Function Invoke(obj As Object, name As String, ParamArray args() As Object) As Object
+        Dim method = obj.GetType().GetMethods(AnyMember).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length)
+        Try
+            Return method.Invoke(obj, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>A field or property of obj (private ones and WithEvents controls too).</summary>
+    Public Function Member(obj As Object, name As String) As Object
+        Dim t = obj.GetType()
+        Do While t IsNot Nothing
+            Dim p = t.GetProperty(name, AnyMember Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(obj)
+            Dim f = t.GetField(name, AnyMember Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(obj)
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(obj.GetType().Name, name)
+    End Function
+
+    Public Sub SetMember(obj As Object, name As String, value As Object)
+        Dim t = obj.GetType()
+        Do While t IsNot Nothing
+            Dim p = t.GetProperty(name, AnyMember Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing AndAlso p.CanWrite Then p.SetValue(obj, value) : Return
+            Dim f = t.GetField(name, AnyMember Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then f.SetValue(obj, value) : Return
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(obj.GetType().Name, name)
+    End Sub
+
+    ''' <summary>A control of a form by name, as the form's code reaches it.</summary>
+    Public Function Ctl(Of T)(form As Object, name As String) As T
+        Return CType(Member(form, name), T)
+    End Function
+
+    ''' <summary>Clicks a button or menu item as a person does.</summary>
+    Public Sub Click(form As Object, name As String)
+        Dim item = Member(form, name)
+        If TypeOf item Is ToolStripItem Then
+            CType(item, ToolStripItem).PerformClick()
+        ElseIf TypeOf item Is Button Then
+            CType(item, Button).PerformClick()
+        Else
+            Invoke(item, "OnClick", EventArgs.Empty)
+        End If
+    End Sub
+
+    ''' <summary>The default instance of a form (My.Forms), the one the program's forms call.</summary>
+    Public Function DefaultForm(Of T As Form)() As T
+        Dim myProject = GetType(A_BasicInfo).Assembly.GetType("NORREZA.My.MyProject")
+        Dim forms = myProject.GetProperty("Forms", AnyMember).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
+
+    ''' <summary>
+    ''' Builds the main screen (My.Forms.A_BasicInfo) and runs the steps that subLoading runs after
+    ''' the date check. Its Load handler, which starts with the date check, is taken off, so the
+    ''' form can be shown later as the other screens do.
+    ''' </summary>
+    Public Function LoadMainScreen() As A_BasicInfo
+        Dim main = DefaultForm(Of A_BasicInfo)()
+        GetType(Form).GetEvent("Load").RemoveEventHandler(main, [Delegate].CreateDelegate(GetType(EventHandler), main, "A_BasicInfo_Load"))
+
+        Ctl(Of MenuStrip)(main, "Mem_Bar").Renderer = New CustomMenuStrip(Color.FromArgb(7, 73, 149))
+        Dim language As New CommonLanguageManager
+        SetMember(main, "language", language)
+        language.subTranslateForm(main)
+        SetMember(main, "strVer", Invoke(main, "funcStrGetVer"))
+        SetMember(main, "strHardCodingVer", "A1.07.00")
+        Dim publish As New A_PublishAuthorizerInfo(CStr(Member(main, "strHardCodingVer")))
+        Dim client As New A_ClientInfo(CStr(Member(main, "strHardCodingVer")))
+        SetMember(main, "aPublishAuthorizerInfo", publish)
+        SetMember(main, "aClientInfo", client)
+        publish.subSetLanguage()
+        client.subSetLanguage()
+        Invoke(main, "subSetOthersLan")
+        CommonUtils.P_SubSetControlFont(main)
+        Invoke(main, "subGetIra", True)
+
+        Dim iniData As String = String.Empty
+        CommonUtils.P_FuncIniGetIniValue("XMLValidationChk", "XMLValidationChk", CommonUtils.P_strIecArticleHomePath & "Article.INI", iniData)
+        SetMember(main, "strIniData", iniData)
+        Dim temp = CStr(Member(main, "C_TEMP"))
+        ComCConstNORREZA.P_strTempPath = Path.Combine(CommonUtils.P_strIecArticleHomePath, temp,
+                                                      temp & Process.GetCurrentProcess().Id & Now.Date.ToString(CStr(Member(main, "C_FORMART_DATE"))))
+        Directory.CreateDirectory(ComCConstNORREZA.P_strTempPath)
+
+        main.Height = CommonUtils.P_intHeigth
+        main.Width = CommonUtils.P_intWidth
+        main.subSpreadDisplay()
+        Invoke(main, "subClear")
+        Invoke(main, "subDataGridView", 5)
+        CommonUtils.P_SubEnable(main)
+        main.Top = 0
+        main.MinimumSize = New Size(1024, 726)
+        Return main
+    End Function
+
+    ''' <summary>A fresh folder for one test's files.</summary>
+    Public Function WorkFolder(name As String) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "norreza-tests", name)
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+End Module
+
+''' <summary>
+''' Answers the modal dialogs a step opens, in order: a DialogResult answers a message box, a String
+''' path answers a file dialog (Nothing cancels it), an Action(Of Form) works a program form. A message
+''' box with no answer left gets OK. The texts of the message boxes are kept in Messages.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+    Private Const AnyInstance As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As New Queue(Of Object)
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private WithEvents timer As New Timer With {.Interval = 100}
+
+    Public Sub New(ParamArray answers() As Object)
+        For Each answer In answers
+            Me.answers.Enqueue(answer)
+        Next
+        timer.Start()
+    End Sub
+
+    Private Sub Tick(sender As Object, e As EventArgs) Handles timer.Tick
+        answered.RemoveWhere(Function(f) Not f.Visible)
+        For Each form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not form.Modal OrElse Not form.Visible OrElse answered.Contains(form) Then Continue For
+            answered.Add(form)
+            Dim answer = If(answers.Count > 0, answers.Dequeue(), Nothing)
+            Select Case form.GetType().Name
+                Case "MessageBoxForm"
+                    Messages.Add(CStr(form.GetType().GetField("msgbox_text", AnyInstance).GetValue(form)))
+                    form.DialogResult = If(TypeOf answer Is DialogResult, CType(answer, DialogResult), DialogResult.OK)
+                Case "DialogForm"
+                    Dim dialog = form.GetType().GetFields(AnyInstance).Select(Function(f) f.GetValue(form)).OfType(Of FileDialog)().First()
+                    If answer Is Nothing Then
+                        form.DialogResult = DialogResult.Cancel
+                    Else
+                        CType(GetType(FileDialog).GetField("fileNameComboBox", AnyInstance).GetValue(dialog), ComboBox).Text = CStr(answer)
+                        CType(GetType(FileDialog).GetField("openSaveButton", AnyInstance).GetValue(dialog), Button).PerformClick()
+                    End If
+                Case Else
+                    If TypeOf answer Is Action(Of Form) Then CType(answer, Action(Of Form))(form) Else form.Close()
+            End Select
+            Exit For
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
