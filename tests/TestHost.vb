@@ -67,19 +67,21 @@ Public Module TestHost
     End Sub
 
     ''' <summary>The default instance of a form (My.Forms), the one the program's forms call.</summary>
-    Public Function DefaultForm(Of T As Form)() As T
+    Public Function DefaultForm(Of T As Form)(Optional fresh As Boolean = False) As T
         Dim myProject = GetType(A_BasicInfo).Assembly.GetType("NORREZA.My.MyProject")
         Dim forms = myProject.GetProperty("Forms", AnyMember).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
+        Dim instance = forms.GetType().GetProperty(GetType(T).Name)
+        If fresh Then instance.SetValue(forms, Nothing)
+        Return CType(instance.GetValue(forms), T)
     End Function
 
     ''' <summary>
-    ''' Builds the main screen (My.Forms.A_BasicInfo) and runs the steps that subLoading runs after
+    ''' Builds a new main screen (My.Forms.A_BasicInfo) and runs the steps that subLoading runs after
     ''' the date check. Its Load handler, which starts with the date check, is taken off, so the
     ''' form can be shown later as the other screens do.
     ''' </summary>
     Public Function LoadMainScreen() As A_BasicInfo
-        Dim main = DefaultForm(Of A_BasicInfo)()
+        Dim main = DefaultForm(Of A_BasicInfo)(fresh:=True)
         GetType(Form).GetEvent("Load").RemoveEventHandler(main, [Delegate].CreateDelegate(GetType(EventHandler), main, "A_BasicInfo_Load"))
 
         Ctl(Of MenuStrip)(main, "Mem_Bar").Renderer = New CustomMenuStrip(Color.FromArgb(7, 73, 149))
