@@ -52,9 +52,8 @@ Partial Public Class A_Compounding
             Call Me.subSetCompoundView()
             Call Me.subSpreadDisplay()
 
-            ' Turning ShowInTaskbar off and on again makes Windows Forms recreate the window
-            ' handle, so the form gets a fresh taskbar entry.
-            Me.ShowInTaskbar = False
+            ' Turning ShowInTaskbar off here recreated the window handle inside Load, which under
+            ' Mono runs Load again without end: the form only keeps its taskbar entry.
             Me.ShowInTaskbar = True
             Me.BringToFront()
 

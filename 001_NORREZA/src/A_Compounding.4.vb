@@ -146,7 +146,7 @@ Partial Public Class A_Compounding
             Dim strInfo As String = String.Empty
             ' This call overwrites the drProductData field, which the status checks below then
             ' read.
-            If funcblnGetProductInfo(strFileName, drProductData, strInfo) = True Then
+            If funcblnGetProductInfo(strFileName, drProductData, strInfo) = False Then
                 CommonUtils.P_FuncMsgDisp(strInfo, 0, "")
             End If
 
