@@ -171,14 +171,15 @@ INSERT INTO M_SUBSTANCE (CHEMICAL_CD, EC_NO, SUBSTANCE_NAME_E, SUBSTANCE_NAME_J,
 VALUES ('7440-31-5', '231-141-8', 'Tin', 'スズ', '锡', 'Other', 'その他', '其他');
 
 -- 用途(0001 = 適用除外なし、0002 = 閾値以下、LR06 の K01 = 組成変換の対象外)
+-- DESCRIPTION は申告XMLの読込で用途を引くキー(Exemption@description)なので、全規制を通して一意にする
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY,
     FLAG_HG, FLAG_CD, FLAG_PB, FLAG_CR, FLAG_VEHICLE, FLAG_PARTS)
-VALUES ('LR03', '0001', 'No exemption', '0', 'No exemption applies', '適用除外なし', '无豁免', '0', '2000-01-01', '9999-12-31', 'ELV-NONE', 'All', '1', '1', '1', '1', '1', '1');
+VALUES ('LR03', '0001', 'No exemption (ELV)', '0', 'No exemption applies', '適用除外なし', '无豁免', '0', '2000-01-01', '9999-12-31', 'ELV-NONE', 'All', '1', '1', '1', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY,
     FLAG_HG, FLAG_CD, FLAG_PB, FLAG_CR, FLAG_VEHICLE, FLAG_PARTS)
-VALUES ('LR03', '0002', 'Below threshold', '00', 'Below the threshold', '閾値以下', '低于阈值', '0', '2000-01-01', '9999-12-31', 'ELV-BELOW', 'All', '1', '1', '1', '1', '1', '1');
+VALUES ('LR03', '0002', 'Below threshold (ELV)', '00', 'Below the threshold', '閾値以下', '低于阈值', '0', '2000-01-01', '9999-12-31', 'ELV-BELOW', 'All', '1', '1', '1', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY, FLAG_PB, FLAG_VEHICLE, FLAG_PARTS)
-VALUES ('LR03', '0101', 'Lead as an alloying element in steel', '1(a)', 'Lead as an alloying element in steel (up to 0.35 % lead by weight)', '鋼材の合金成分としての鉛(0.35wt%以下)', '钢中作为合金元素的铅(≤0.35%)', '1', '2000-01-01', '9999-12-31', 'ELV-1(a)', 'All', '1', '1', '1');
+VALUES ('LR03', '0101', 'Lead as an alloying element in steel (ELV)', '1(a)', 'Lead as an alloying element in steel (up to 0.35 % lead by weight)', '鋼材の合金成分としての鉛(0.35wt%以下)', '钢中作为合金元素的铅(≤0.35%)', '1', '2000-01-01', '9999-12-31', 'ELV-1(a)', 'All', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY, FLAG_PB, FLAG_VEHICLE, FLAG_PARTS)
 VALUES ('LR03', '0102', 'Lead in solder in electronic circuit boards', '8(a)', 'Lead in solder in electronic circuit boards', '電子基板のはんだ中の鉛', '电路板焊料中的铅', '1', '2000-01-01', '2016-01-01', 'ELV-8(a)', 'All', '1', '1', '');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY, FLAG_CR, FLAG_VEHICLE, FLAG_PARTS)
@@ -227,7 +228,7 @@ VALUES ('LR07', '0503', 'Chromium VI in leather articles', 'CR6-1', 'Chromium VI
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, JAMP_DESCRIPTION, CATEGORY)
 VALUES ('LR01', '0601', 'Declarable above threshold', 'JIG-A', 'Declarable substance above the reporting threshold', '報告閾値を超える申告物質', '超过报告阈值的申报物质', '1', 'JIG-A', 'All');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, JAMP_DESCRIPTION, CATEGORY)
-VALUES ('LR02', '0701', 'Declarable above threshold', 'GADSL-D', 'Declarable substance above the reporting threshold', '報告閾値を超える申告物質', '超过报告阈值的申报物质', '1', 'GADSL-D', 'All');
+VALUES ('LR02', '0701', 'Declarable above threshold (GADSL)', 'GADSL-D', 'Declarable substance above the reporting threshold', '報告閾値を超える申告物質', '超过报告阈值的申报物质', '1', 'GADSL-D', 'All');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, JAMP_DESCRIPTION, CATEGORY)
 VALUES ('IC01', '0801', 'Any application', 'D-All', 'Any application', '全用途', '所有用途', '1', 'IEC-D-All', 'All');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, JAMP_DESCRIPTION, CATEGORY)
