@@ -430,7 +430,7 @@ Public Class NORREZA01Print
             '出力対象の画面ID設定
             IMH01.subSetFormID(A_BasicInfo.Name)
             '出力テンプレートファイル保存先フォルダパス設定
-            strExcelTempletFolder = Path.Combine(P_strIecArticleHomePath, "EXCEL\")
+            strExcelTempletFolder = Path.Combine(P_strIecArticleHomePath, "EXCEL")
             IMH01.subSetExcelTemplateFolder(strExcelTempletFolder)
             '出力テンプレートファイル名設定
             If (P_strLanName.Equals("Chinese")) Then

@@ -72,7 +72,7 @@ Public Class IAB01Print
             strdir = String.Empty
             strtempstr = String.Empty
             IMH01.subSetFormID("A_IngredientInfo")
-            strdir = Path.Combine(CommonUtils.P_strIecArticleHomePath, "EXCEL\")
+            strdir = Path.Combine(CommonUtils.P_strIecArticleHomePath, "EXCEL")
             IMH01.subSetExcelTemplateFolder(strdir)
             If CommonUtils.P_strLanName.Equals("Chinese") Then
                 strtempstr = "A_IngredientInfo_Template_chn.xlsx"

@@ -66,7 +66,7 @@ Public Class IAC01Print
             IMH01.subSetFormID(cstrA_REGULATION)
 
             'Excelテンプレートのパスをセットします。
-            strExcelTemplatePath = Path.Combine(Common.CommonUtils.P_strIecArticleHomePath, "EXCEL\")
+            strExcelTemplatePath = Path.Combine(Common.CommonUtils.P_strIecArticleHomePath, "EXCEL")
             'IMH01画面にExcelテンプレートのパスを設定します
             IMH01.subSetExcelTemplateFolder(strExcelTemplatePath)
 

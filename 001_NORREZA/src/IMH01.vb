@@ -272,6 +272,8 @@ Public Class IMH01
             ' throws, it stays open.
             comExcel.subOpenExcel()
 
+            ' A disabled form does not close under Mono: enabled first.
+            Call CommonUtils.P_SubEnable(Me)
             Me.Close()
         Catch ex As Exception
             CommonUtils.errorContent = ex
@@ -384,6 +386,7 @@ Public Class IMH01
                 ' The workbook is closed before the dialog closes and AI00002 is shown. If
                 ' anything above throws, AE00198 appears instead and the dialog stays open.
                 comExcel.subCloseExcel()
+                Call CommonUtils.P_SubEnable(Me)
                 Me.Close()
                 CommonUtils.P_FuncMsgDisp("AI00002")
             End If

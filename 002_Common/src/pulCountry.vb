@@ -49,6 +49,8 @@ Public Class pulCountry
         dtb.Columns.Add(C_NAME_JP, GetType(String))
         dtb.Columns.Add(C_NAME_EN, GetType(String))
         dtb.Columns.Add(C_NAME_CH, GetType(String))
+        ' 空欄（国が未設定の場合に選択される）
+        dtb.Rows.Add("", "", "", "")
         dtb.Rows.Add("JP", "日本", "Japan", "日本")
         dtb.Rows.Add("CN", "中国", "China", "中国")
         dtb.Rows.Add("TW", "台湾", "Taiwan", "台湾")
