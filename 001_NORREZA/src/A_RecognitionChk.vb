@@ -141,7 +141,9 @@ Public Class A_RecognitionChk
             'Step5対応 キャンセルの場合処理を中止する
             If String.IsNullOrEmpty(strOutPath) Then
                 ' The Finally block still runs after this early exit and re-enables the controls;
-                ' the work folder created above is left in place.
+                ' the work folder created above is left in place. A disabled form does not close
+                ' under Mono: enabled first.
+                CommonUtils.P_SubEnable(Me)
                 Me.Close()
                 Exit Sub
             End If
@@ -291,6 +293,7 @@ Public Class A_RecognitionChk
             ' removed.
             CommonUtils.P_FuncMsgDisp("AI00002", 0, "")
 
+            CommonUtils.P_SubEnable(Me)
             Me.Close()
 
         Catch ex As Exception
