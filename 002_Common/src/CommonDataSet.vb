@@ -283,6 +283,10 @@ Partial Public Class CommonDataSet
                        "用途画面表示条件_05", "用途画面表示条件_06", "用途画面表示条件_07", "用途画面表示条件_08", "用途画面表示条件_09", "用途画面表示条件_10", "用途画面表示条件_11",
                        "用途画面表示条件_12", "用途画面表示条件_13", "用途画面表示条件_14", "用途画面表示条件_15", "用途画面表示条件_16", "用途画面表示条件_17", "用途画面表示条件_18",
                        "用途画面表示条件_19", "用途画面表示条件_20", "用途画面表示条件_21", "用途画面表示条件_22", "RowNo:I", "ConvertFlg")
+            ' 適用除外の期間・選択条件・カテゴリーは 0（未選択）で始まる（選択画面へ整数で渡すため）
+            For Each strColumn As String In {"ELV選択条件区分", "ELV適用除外期間", "RoHS選択条件区分", "RoHS適用除外期間", "RoHS全カテゴリー"}
+                Columns(strColumn).DefaultValue = 0
+            Next
         End Sub
 
         Public Function NewIngredientInfoDataTableRow() As IngredientInfoDataTableRow
@@ -1614,7 +1618,8 @@ Partial Public Class CommonDataSet
         Inherits CommonDataTableBase(Of ErrorDataTableRow)
 
         Public Sub New()
-            MyBase.New("ErrorDataTable", "種別", "画面名", "行番号", "項目ID", "項目名", "エラー内容", "FormID", "RowNo:I", "ColumnNo:I", "エラーID")
+            ' エラーID は 5 列目（各画面の funcHasError が列番号 5 で読む）
+            MyBase.New("ErrorDataTable", "種別", "画面名", "行番号", "項目ID", "項目名", "エラーID", "エラー内容", "FormID", "RowNo:I", "ColumnNo:I")
         End Sub
 
         Public Function NewErrorDataTableRow() As ErrorDataTableRow
