@@ -169,8 +169,9 @@ Partial Public Class A_Regulation
 
                     ' Column 16 of the clicked row must hold a value, because ToString is called
                     ' on it directly. Cancelling the event stops the grid's own double-click
-                    ' handling, so only the modal dialog opens.
-                    aUseCodeRegulation = New A_UseCodeRegulation(strRegulation_ID, txt_ObjectEria.Text, regulationFpSpread_Sheet.Cells(intRowCount, 16).Value.ToString, blnEffective, blnFinalizeFlg, strUse_ID)
+                    ' handling, so only the modal dialog opens. The dialog binds each comma-separated
+                    ' entry as an AREA_ID, so the area IDs are passed, not the area names shown.
+                    aUseCodeRegulation = New A_UseCodeRegulation(strRegulation_ID, strAreaIds.Replace("', '", ","), regulationFpSpread_Sheet.Cells(intRowCount, 16).Value.ToString, blnEffective, blnFinalizeFlg, strUse_ID)
                     e.Cancel = True
                     aUseCodeRegulation.Owner = Me
                     aUseCodeRegulation.ShowDialog()

@@ -460,6 +460,8 @@ Partial Public Class A_Regulation
                 .Append("    AND MIR.IEC62474_DB_VER = @IecDbVer ")
             End With
 
+            ' The helper fills the table it is given, so the rows of an earlier load are dropped first.
+            areaInfoDataTable.Clear()
             sqlite.subExecuteDataTable(strSql.ToString(), prms, areaInfoDataTable)
             sqlite.subCloseDB()
 
@@ -492,10 +494,10 @@ Partial Public Class A_Regulation
     ''' </summary>
     ''' <remarks></remarks>
     Private Function funcBuildAreaIdParams(ByVal prmList As List(Of SQLiteParameter)) As String
-        ' strAreaIds is expected as area IDs joined by "','", so "A01','A02" splits into A01 and
+        ' strAreaIds is expected as area IDs joined by "', '" (funcstrArea), so "A01', 'A02" splits into A01 and
         ' A02. Nothing is treated as empty, which still gives one element, so at least one
         ' parameter is always added and the IN list is never empty.
-        Dim ids() As String = If(strAreaIds, String.Empty).Split(New String() {"','"}, StringSplitOptions.None)
+        Dim ids() As String = If(strAreaIds, String.Empty).Split(New String() {"', '"}, StringSplitOptions.None)
         Dim names As New List(Of String)
         For i As Integer = 0 To ids.Length - 1
             ' Each ID gets its own numbered name (@AreaId0, @AreaId1, ...) and is bound as a value

@@ -409,7 +409,7 @@ Partial Public Class A_Regulation
     ''' The path is fixed once, when the form is constructed. It points to a Log subfolder of the
     ''' application's directory.
     ''' </summary>
-    Private strLogFilePath As String = My.Application.Info.DirectoryPath & "\Log\" & cstrConvlog
+    Private strLogFilePath As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Log", cstrConvlog)
     ''' <summary>
     ''' The encoding is looked up once per form instance. Characters that Shift_JIS cannot represent
     ''' are replaced when text is encoded with it.

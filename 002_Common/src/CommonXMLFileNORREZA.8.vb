@@ -165,7 +165,7 @@ Partial Public Class CommonXMLFileNORREZA
             ' created in that namespace, and XPath needs the "ns" prefix because unprefixed XPath
             ' names match only elements with no namespace. A file without that element or
             ' attribute throws here, and the call returns False.
-            strUriSpace = xmllsttemp.Item(0).Attributes.Item(C_TAB_XMLNS).Value
+            strUriSpace = xmllsttemp.Item(0).Attributes(C_TAB_XMLNS).Value
 
             nsManager = New XmlNamespaceManager(xmlDoc.NameTable)
             nsManager.AddNamespace("ns", strUriSpace)
