@@ -113,11 +113,10 @@ Public Class IngredientTests
     End Sub
 
     Private Shared Function ErrorTexts() As List(Of String)
-        Dim texts As New List(Of String)
-        For Each f In Application.OpenForms.OfType(Of A_ContentsError)().ToList()
-            texts.AddRange(Ctl(Of DataGridView)(f, "dataGridView").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(5).Value)))
-            Click(f, "btn_Closes")
-        Next
+        ' The newest error list is this check's; lists left open before it are closed too.
+        Dim lists = Application.OpenForms.OfType(Of A_ContentsError)().ToList()
+        Dim texts = Ctl(Of DataGridView)(lists.Last(), "dataGridView").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(5).Value)).ToList()
+        lists.ForEach(Sub(f) Click(f, "btn_Closes"))
         Return texts
     End Function
 

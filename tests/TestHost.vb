@@ -82,6 +82,7 @@ Public Module TestHost
     ''' </summary>
     Public Function LoadMainScreen() As A_BasicInfo
         Dim main = DefaultForm(Of A_BasicInfo)(fresh:=True)
+        CommonUtils.errorContent = Nothing ' as at a new start: no error held from an earlier test
         GetType(Form).GetEvent("Load").RemoveEventHandler(main, [Delegate].CreateDelegate(GetType(EventHandler), main, "A_BasicInfo_Load"))
 
         Ctl(Of MenuStrip)(main, "Mem_Bar").Renderer = New CustomMenuStrip(Color.FromArgb(7, 73, 149))
