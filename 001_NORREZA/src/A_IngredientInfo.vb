@@ -198,7 +198,7 @@ Partial Public Class A_IngredientInfo
     ''' C_CAS_NO and the C_COL_USAGE_CONDITION_xx constants spell the same text as these Japanese
     ''' aliases, so an alias and its constant must change together.
     ''' </summary>
-    Private Const C_SUBSTANCE_SQL As String = "SELECT CHEMICAL_TYPE         AS 物質コード種別 " _
+    Friend Const C_SUBSTANCE_SQL As String = "SELECT CHEMICAL_TYPE         AS 物質コード種別 " _
                                                & ",CHEMICAL_CD           AS CAS番号 " _
                                                & ",EC_NO                 AS EC_NO " _
                                                & ",SUBSTANCE_NAME_E      AS 物質名英 " _

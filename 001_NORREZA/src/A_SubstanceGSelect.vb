@@ -8,56 +8,6 @@ Imports Common
 Public Class A_SubstanceGSelect
 
 #Region "定数"
-    ''' <summary>
-    ''' 物質マスタ取得SQL(A_IngredientInfo の C_SUBSTANCE_SQL と同じ内容。
-    ''' 別名は MaterialDataTable の列名と一致させること)
-    ''' </summary>
-    Private Const C_SUBSTANCE_SQL As String = "SELECT CHEMICAL_TYPE         AS 物質コード種別 " _
-                                               & ",CHEMICAL_CD           AS CAS番号 " _
-                                               & ",EC_NO                 AS EC_NO " _
-                                               & ",SUBSTANCE_NAME_E      AS 物質名英 " _
-                                               & ",SUBSTANCE_NAME_J      AS 物質名日 " _
-                                               & ",SUBSTANCE_NAME_C      AS 物質名中 " _
-                                               & ",SUBSTANCE_SYNONYMS_E  AS 物質名別名英 " _
-                                               & ",SUBSTANCE_SYNONYMS_J  AS 物質名別名日 " _
-                                               & ",SUBSTANCE_SYNONYMS_C  AS 物質名別名中 " _
-                                               & ",SUBSTANCE_GROUP_E     AS 参考物質群名英 " _
-                                               & ",SUBSTANCE_GROUP_J     AS 参考物質群名日 " _
-                                               & ",SUBSTANCE_GROUP_C     AS 参考物質群名中 " _
-                                               & ",REGULATION_TYPE_01    AS 規制種別_01 " _
-                                               & ",REGULATION_TYPE_02    AS 規制種別_02 " _
-                                               & ",REGULATION_TYPE_03    AS 規制種別_03 " _
-                                               & ",REGULATION_TYPE_04    AS 規制種別_04 " _
-                                               & ",REGULATION_TYPE_05    AS 規制種別_05 " _
-                                               & ",REGULATION_TYPE_06    AS 規制種別_06 " _
-                                               & ",REGULATION_TYPE_07    AS 規制種別_07 " _
-                                               & ",REGULATION_TYPE_08    AS 規制種別_08 " _
-                                               & ",REGULATION_TYPE_09    AS 規制種別_09 " _
-                                               & ",ENTRY_DATE            AS 登録日 " _
-                                               & ",USAGE_CONDITION_01    AS 用途画面表示条件_01 " _
-                                               & ",USAGE_CONDITION_02    AS 用途画面表示条件_02 " _
-                                               & ",USAGE_CONDITION_03    AS 用途画面表示条件_03 " _
-                                               & ",USAGE_CONDITION_04    AS 用途画面表示条件_04 " _
-                                               & ",USAGE_CONDITION_05    AS 用途画面表示条件_05 " _
-                                               & ",USAGE_CONDITION_06    AS 用途画面表示条件_06 " _
-                                               & ",USAGE_CONDITION_07    AS 用途画面表示条件_07 " _
-                                               & ",USAGE_CONDITION_08    AS 用途画面表示条件_08 " _
-                                               & ",USAGE_CONDITION_09    AS 用途画面表示条件_09 " _
-                                               & ",USAGE_CONDITION_10    AS 用途画面表示条件_10 " _
-                                               & ",USAGE_CONDITION_11    AS 用途画面表示条件_11 " _
-                                               & ",USAGE_CONDITION_12    AS 用途画面表示条件_12 " _
-                                               & ",USAGE_CONDITION_13    AS 用途画面表示条件_13 " _
-                                               & ",USAGE_CONDITION_14    AS 用途画面表示条件_14 " _
-                                               & ",USAGE_CONDITION_15    AS 用途画面表示条件_15 " _
-                                               & ",USAGE_CONDITION_16    AS 用途画面表示条件_16 " _
-                                               & ",USAGE_CONDITION_17    AS 用途画面表示条件_17 " _
-                                               & ",USAGE_CONDITION_18    AS 用途画面表示条件_18 " _
-                                               & ",USAGE_CONDITION_19    AS 用途画面表示条件_19 " _
-                                               & ",USAGE_CONDITION_20    AS 用途画面表示条件_20 " _
-                                               & ",USAGE_CONDITION_21    AS 用途画面表示条件_21 " _
-                                               & ",USAGE_CONDITION_22    AS 用途画面表示条件_22 " _
-                                               & " FROM M_SUBSTANCE "       'マスタ化学物質_CAS登録番号、SQL
-
     'CAS番号列
     Private Const C_COL_CAS_NO As String = "CAS番号"
 #End Region
@@ -331,7 +281,7 @@ Public Class A_SubstanceGSelect
             'DBオープン
             db.subOpenDB()
 
-            Call db.subExecuteDataTable(C_SUBSTANCE_SQL, Nothing, dtSubstanceKey)
+            Call db.subExecuteDataTable(A_IngredientInfo.C_SUBSTANCE_SQL, Nothing, dtSubstanceKey)
 
             'DBクローズ
             db.subCloseDB()

@@ -513,6 +513,10 @@ Public NotInheritable Class CommonUtils
     ''' </summary>
     Public Shared Function P_FuncMsgDisp(ByVal strMsgId As String, ByVal strParam1 As String, Optional ByVal strParam2 As String = "",
                                          Optional ByVal strParam3 As String = "", Optional ByVal intBtn As Integer = 0) As Integer
+        ' メッセージIDが空（呼び出し元で表示するメッセージが無い）場合は表示しない
+        If String.IsNullOrEmpty(strMsgId) Then
+            Return DialogResult.OK
+        End If
         Dim strText As String = funcstrGetMsgText(strMsgId)
         If strText Is Nothing Then
             strText = If(strMsgId, String.Empty)
@@ -1016,14 +1020,14 @@ Public NotInheritable Class CommonUtils
     ''' 参照番号_日時（依頼出力名）
     ''' </summary>
     Public Shared Function P_StrRequestFileNm(ByVal strReferenceNo As String, ByVal strTime As String) As String
-        Return funcstrJoinName(P_StrProductAfterNm(strReferenceNo), strTime)
+        Return P_StrTempFileNm(strReferenceNo, strTime)
     End Function
 
     ''' <summary>
     ''' 製品名_日時_行番号(3桁).xml（依頼出力の製品ごとのXML）
     ''' </summary>
     Public Shared Function P_StrRequestFilesNm(ByVal strName As String, ByVal strTime As String, ByVal intIndex As Integer) As String
-        Return funcstrJoinName(funcstrJoinName(strName, strTime), (intIndex + 1).ToString("000")) & ".xml"
+        Return P_StrTempFilesNm(strName, strTime, intIndex)
     End Function
 
     ''' <summary>
