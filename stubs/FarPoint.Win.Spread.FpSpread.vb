@@ -49,11 +49,9 @@ Namespace FarPoint.Win.Spread
         Public Event CellDoubleClick As EventHandler(Of CellClickEventArgs)
         Public Event Change As EventHandler(Of ChangeEventArgs)
         Public Event EnterCell As EventHandler(Of EnterCellEventArgs)
-        Public Event LeaveCell As EventHandler(Of LeaveCellEventArgs)
         Public Event SubEditorOpening As EventHandler(Of SubEditorOpeningEventArgs)
         Public Event ClipboardPasted As EventHandler(Of ClipboardPastedEventArgs)
         Public Event ComboCloseUp As EventHandler(Of EditorNotifyEventArgs)
-        Public Event ButtonClicked As EventHandler(Of EditorNotifyEventArgs)
 
         Public Sub New()
             _sheets = New SheetViewCollection(Me)
@@ -420,12 +418,6 @@ Namespace FarPoint.Win.Spread
             If s Is Nothing Then Return
             EnsureVisible(s.ActiveRowIndex, s.ActiveColumnIndex)
         End Sub
-
-        ''' <summary>セルを表示する</summary>
-        Public Sub ShowCell(rowViewportIndex As Integer, columnViewportIndex As Integer, row As Integer, column As Integer,
-                            vertical As VerticalPosition, horizontal As HorizontalPosition)
-            EnsureVisible(row, column)
-        End Sub
 #End Region
 
 #Region "描画"
@@ -757,10 +749,7 @@ Namespace FarPoint.Win.Spread
                     If cell.Locked Then Return
                     If TypeOf cell.CellType Is CheckBoxCellType Then
                         cell.Value = Not CheckBoxCellType.IsChecked(cell.Value)
-                        RaiseEvent ButtonClicked(Me, New EditorNotifyEventArgs(r, c, Nothing))
                         RaiseEvent Change(Me, New ChangeEventArgs(r, c))
-                    ElseIf TypeOf cell.CellType Is ButtonCellType Then
-                        RaiseEvent ButtonClicked(Me, New EditorNotifyEventArgs(r, c, Nothing))
                     ElseIf TypeOf cell.CellType Is ComboBoxCellType Then
                         OpenCombo(r, c)
                     End If
@@ -809,7 +798,6 @@ Namespace FarPoint.Win.Spread
                     If Not cell.Locked AndAlso TypeOf cell.CellType Is CheckBoxCellType Then
                         ' 続けて押したチェックボックスも切り替える
                         cell.Value = Not CheckBoxCellType.IsChecked(cell.Value)
-                        RaiseEvent ButtonClicked(Me, New EditorNotifyEventArgs(r, c, Nothing))
                         RaiseEvent Change(Me, New ChangeEventArgs(r, c))
                     Else
                         StartEdit(Nothing)
@@ -829,7 +817,7 @@ Namespace FarPoint.Win.Spread
 #End Region
 
 #Region "アクティブセルの移動"
-        ''' <summary>アクティブセルを移す（LeaveCell／EnterCell を起こす）</summary>
+        ''' <summary>アクティブセルを移す（EnterCell を起こす）</summary>
         Private Sub MoveActiveCell(r As Integer, c As Integer, clearSelection As Boolean)
             Dim s As SheetView = Sheet()
             If s Is Nothing OrElse s.RowCount = 0 OrElse s.ColumnCount = 0 Then Return
@@ -840,9 +828,6 @@ Namespace FarPoint.Win.Spread
                 EnsureVisible(r, c)
                 Return
             End If
-            Dim leave As New LeaveCellEventArgs(s.ActiveRowIndex, s.ActiveColumnIndex, r, c)
-            RaiseEvent LeaveCell(Me, leave)
-            If leave.Cancel Then Return
             s.SetActiveCell(r, c)
             EnsureVisible(r, c)
             RaiseEvent EnterCell(Me, New EnterCellEventArgs(r, c))

@@ -244,23 +244,6 @@ Namespace FarPoint.Win.Spread
         End Sub
     End Class
 
-    Public Class LeaveCellEventArgs
-        Inherits EventArgs
-
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Column As Integer
-        Public ReadOnly Property NewRow As Integer
-        Public ReadOnly Property NewColumn As Integer
-        Public Property Cancel As Boolean
-
-        Public Sub New(row As Integer, column As Integer, newRow As Integer, newColumn As Integer)
-            Me.Row = row
-            Me.Column = column
-            Me.NewRow = newRow
-            Me.NewColumn = newColumn
-        End Sub
-    End Class
-
     Public Class EditorNotifyEventArgs
         Inherits EventArgs
 
@@ -1177,11 +1160,6 @@ Namespace FarPoint.Win.Spread
             Repaint()
         End Sub
 
-        Public Sub SetColumnWidth(column As Integer, width As Integer)
-            Columns(column).Width = width
-            Repaint()
-        End Sub
-
         ''' <summary>範囲のセルを消す（dataOnly なら値だけ）</summary>
         Public Sub ClearRange(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer, dataOnly As Boolean)
             EnsureBound()
@@ -1245,20 +1223,6 @@ Namespace FarPoint.Win.Spread
                 _spans.Remove(cell)
             End If
             Repaint()
-        End Sub
-
-        ''' <summary>セルを結合する</summary>
-        Public Sub AddSpanCell(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer)
-            Dim c As Cell = GetCell(Nothing, row, column)
-            c.RowSpan = rowCount
-            c.ColumnSpan = columnCount
-        End Sub
-
-        ''' <summary>結合を解く</summary>
-        Public Sub RemoveSpanCell(row As Integer, column As Integer)
-            Dim c As Cell = GetCell(Nothing, row, column)
-            c.RowSpan = 1
-            c.ColumnSpan = 1
         End Sub
 
         ''' <summary>セルを含む結合範囲（結合していなければ Nothing）</summary>

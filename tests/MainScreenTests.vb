@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports Common
 Imports FarPoint.Win.Spread
 Imports NORREZA

@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports System.Reflection
 Imports Common
 Imports NORREZA
