@@ -55,14 +55,6 @@ Partial Public Class CommonDataSet
         End Get
     End Property
 
-    ''' <summary>製品情報</summary>
-    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property ProductDataTable() As ProductDataTableDataTable
-        Get
-            Return CType(Tables("ProductDataTable"), ProductDataTableDataTable)
-        End Get
-    End Property
-
     ''' <summary>エラー情報</summary>
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
     Public ReadOnly Property ErrorDataTable() As ErrorDataTableDataTable
@@ -76,46 +68,6 @@ Partial Public Class CommonDataSet
     Public ReadOnly Property CompoundingDataTable() As CompoundingDataTableDataTable
         Get
             Return CType(Tables("CompoundingDataTable"), CompoundingDataTableDataTable)
-        End Get
-    End Property
-
-    ''' <summary>用途</summary>
-    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property ApplicationListDataTable() As ApplicationListDataTableDataTable
-        Get
-            Return CType(Tables("ApplicationListDataTable"), ApplicationListDataTableDataTable)
-        End Get
-    End Property
-
-    ''' <summary>物質マスタ</summary>
-    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property MaterialDataTable() As MaterialDataTableDataTable
-        Get
-            Return CType(Tables("MaterialDataTable"), MaterialDataTableDataTable)
-        End Get
-    End Property
-
-    ''' <summary>用途コード規制</summary>
-    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property UseCodeRegulationDataTable() As UseCodeRegulationDataTableDataTable
-        Get
-            Return CType(Tables("UseCodeRegulationDataTable"), UseCodeRegulationDataTableDataTable)
-        End Get
-    End Property
-
-    ''' <summary>使用用途・使用部位</summary>
-    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property UsePartDataTable() As UsePartDataTableDataTable
-        Get
-            Return CType(Tables("UsePartDataTable"), UsePartDataTableDataTable)
-        End Get
-    End Property
-
-    ''' <summary>化合物</summary>
-    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
-    Public ReadOnly Property SubstanceDataTable() As SubstanceDataTableDataTable
-        Get
-            Return CType(Tables("SubstanceDataTable"), SubstanceDataTableDataTable)
         End Get
     End Property
 
@@ -1835,14 +1787,6 @@ Partial Public Class CommonDataSet
                 SetValue(value)
             End Set
         End Property
-        Public Property 出力状況_管理者() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
         Public Property 統合バージョン_管理者() As String
             Get
                 Return GetString()
@@ -2563,14 +2507,6 @@ Partial Public Class CommonDataSet
             MyBase.New(rb)
         End Sub
 
-        Public Property 規制コード() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
         Public Property 用途コード() As String
             Get
                 Return GetString()
@@ -2580,294 +2516,6 @@ Partial Public Class CommonDataSet
             End Set
         End Property
         Public Property 表示記号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途コード説明() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名中() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名予備１() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名予備２() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名予備３() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 適用除外区分() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property HG() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property CD() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property PB() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property CR() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property PBB() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property PBDE() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property DEHP() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property BBP() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property DBP() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property DIBP() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 予備物質５() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 予備物質６() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 予備物質７() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 予備物質８() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 予備物質９() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 予備物質１０() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 車両本体() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 保守部品() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property category() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 発効日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 期限() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 群コード() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property グループ() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property EC_Number() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property Sub_No() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 備考() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 登録日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property LANGUAGEFLAG() As String
             Get
                 Return GetString()
             End Get
@@ -2901,10 +2549,6 @@ Partial Public Class CommonDataSet
                        "用途画面表示条件_19", "用途画面表示条件_20", "用途画面表示条件_21", "用途画面表示条件_22")
         End Sub
 
-        Public Function NewMaterialDataTableRow() As MaterialDataTableRow
-            Return CType(NewRow(), MaterialDataTableRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New MaterialDataTableRow(builder)
         End Function
@@ -2921,14 +2565,6 @@ Partial Public Class CommonDataSet
             MyBase.New(rb)
         End Sub
 
-        Public Property 物質コード種別() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
         Public Property CAS番号() As String
             Get
                 Return GetString()
@@ -2937,79 +2573,7 @@ Partial Public Class CommonDataSet
                 SetValue(value)
             End Set
         End Property
-        Public Property EC_NO() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
         Public Property 物質名英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 物質名日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 物質名中() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 物質名別名英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 物質名別名日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 物質名別名中() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 参考物質群名英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 参考物質群名日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 参考物質群名中() As String
             Get
                 Return GetString()
             End Get
@@ -3082,14 +2646,6 @@ Partial Public Class CommonDataSet
             End Set
         End Property
         Public Property 規制種別_09() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 登録日() As String
             Get
                 Return GetString()
             End Get
@@ -3290,10 +2846,6 @@ Partial Public Class CommonDataSet
             MyBase.New("UseCodeRegulationDataTable", "法規制", "表示記号", "用途名英", "用途名日", "用途名中", "発効日", "期限", "規制種別ID", "用途コード", "説明")
         End Sub
 
-        Public Function NewUseCodeRegulationDataTableRow() As UseCodeRegulationDataTableRow
-            Return CType(NewRow(), UseCodeRegulationDataTableRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New UseCodeRegulationDataTableRow(builder)
         End Function
@@ -3326,46 +2878,6 @@ Partial Public Class CommonDataSet
                 SetValue(value)
             End Set
         End Property
-        Public Property 用途名英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 用途名中() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 発効日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 期限() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
         Public Property 規制種別ID() As String
             Get
                 Return GetString()
@@ -3375,14 +2887,6 @@ Partial Public Class CommonDataSet
             End Set
         End Property
         Public Property 用途コード() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 説明() As String
             Get
                 Return GetString()
             End Get
@@ -3571,10 +3075,6 @@ Partial Public Class CommonDataSet
                        "市町村_英", "市町村_ローカル", "番地_英", "番地_ローカル", "コメント_英", "コメント_ローカル")
         End Sub
 
-        Public Function NewNorreza01PublishDataTableRow() As Norreza01PublishDataTableRow
-            Return CType(NewRow(), Norreza01PublishDataTableRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New Norreza01PublishDataTableRow(builder)
         End Function
@@ -3590,215 +3090,6 @@ Partial Public Class CommonDataSet
         Friend Sub New(ByVal rb As DataRowBuilder)
             MyBase.New(rb)
         End Sub
-
-        Public Property 整理番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 作成日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 承認日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 機関ID() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 会社ID() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 会社名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 会社名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 部署名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 部署名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 役職_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 役職_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 発行者名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 発行者名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property emailアドレス() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 電話番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 内線番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 郵便番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 国() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 都道府県_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 都道府県_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 市町村_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 市町村_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 番地_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 番地_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property コメント_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property コメント_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
 
     End Class
 
@@ -3817,10 +3108,6 @@ Partial Public Class CommonDataSet
                        "電話番号", "内線番号", "郵便番号", "国", "都道府県_英", "都道府県_ローカル", "市町村_英", "市町村_ローカル", "番地_英", "番地_ローカル")
         End Sub
 
-        Public Function NewNorreza01AuthorizerDataTableRow() As Norreza01AuthorizerDataTableRow
-            Return CType(NewRow(), Norreza01AuthorizerDataTableRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New Norreza01AuthorizerDataTableRow(builder)
         End Function
@@ -3836,143 +3123,6 @@ Partial Public Class CommonDataSet
         Friend Sub New(ByVal rb As DataRowBuilder)
             MyBase.New(rb)
         End Sub
-
-        Public Property 承認者名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 承認者名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 部署名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 部署名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 役職_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 役職_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property emailアドレス() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 電話番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 内線番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 郵便番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 国() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 都道府県_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 都道府県_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 市町村_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 市町村_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 番地_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 番地_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
 
     End Class
 
@@ -3992,10 +3142,6 @@ Partial Public Class CommonDataSet
                        "都道府県_ローカル", "市町村_英", "市町村_ローカル", "番地_英", "番地_ローカル", "コメント_英", "コメント_ローカル")
         End Sub
 
-        Public Function NewNorreza01ClientDataTableRow() As Norreza01ClientDataTableRow
-            Return CType(NewRow(), Norreza01ClientDataTableRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New Norreza01ClientDataTableRow(builder)
         End Function
@@ -4011,223 +3157,6 @@ Partial Public Class CommonDataSet
         Friend Sub New(ByVal rb As DataRowBuilder)
             MyBase.New(rb)
         End Sub
-
-        Public Property 整理番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 依頼日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 回答期限() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 伝達事項() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 機関ID() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 会社ID() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 会社名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 会社名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 依頼者名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 依頼者名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 部署名_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 部署名_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 役職_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 役職_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property emailアドレス() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 電話番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 内線番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 郵便番号() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 国() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 都道府県_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 都道府県_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 市町村_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 市町村_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 番地_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 番地_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property コメント_英() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property コメント_ローカル() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
 
     End Class
 
@@ -4246,10 +3175,6 @@ Partial Public Class CommonDataSet
                        "改訂日", "改訂履歴", "成分情報", "規制情報", "出力状況", "取込XMLステータス", "エリア", "統合バージョン", "製品名依頼者情報", "製品品番依頼者情報")
         End Sub
 
-        Public Function NewNorreza01ProductDataTableRow() As Norreza01ProductDataTableRow
-            Return CType(NewRow(), Norreza01ProductDataTableRow)
-        End Function
-
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New Norreza01ProductDataTableRow(builder)
         End Function
@@ -4265,167 +3190,6 @@ Partial Public Class CommonDataSet
         Friend Sub New(ByVal rb As DataRowBuilder)
             MyBase.New(rb)
         End Sub
-
-        Public Property 製品名() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 製品品番() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property メーカ名() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 質量() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 質量単位() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property シリーズ品名() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 報告単位() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property コメント() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 含有判定() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 発行日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 改訂日() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 改訂履歴() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 成分情報() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 規制情報() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 出力状況() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 取込XMLステータス() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property エリア() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 統合バージョン() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 製品名依頼者情報() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
-        Public Property 製品品番依頼者情報() As String
-            Get
-                Return GetString()
-            End Get
-            Set(ByVal value As String)
-                SetValue(value)
-            End Set
-        End Property
 
     End Class
 
