@@ -41,7 +41,6 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property [ReadOnly] As Boolean
         Public Property StringTrim As StringTrimming = StringTrimming.None
         Public Property WordWrap As Boolean
-        Public Property Multiline As Boolean
         Public Property MaxLength As Integer = 255
 
         Public Overrides ReadOnly Property IsTextEditable As Boolean
@@ -275,7 +274,6 @@ Namespace FarPoint.Win.Spread.Model
     Public Enum SortIndicator
         None = 0
         Ascending = 1
-        Descending = 2
     End Enum
 
 End Namespace

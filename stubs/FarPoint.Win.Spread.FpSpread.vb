@@ -6,16 +6,10 @@ Imports FarPoint.Win.Spread.Model
 Namespace FarPoint.Win.Spread
 
     Public Enum VerticalPosition
-        Top = 0
-        Center = 1
-        Bottom = 2
         Nearest = 3
     End Enum
 
     Public Enum HorizontalPosition
-        Left = 0
-        Center = 1
-        Right = 2
         Nearest = 3
     End Enum
 
@@ -139,11 +133,6 @@ Namespace FarPoint.Win.Spread
 
         Public Sub SetViewportLeftColumn(rowViewportIndex As Integer, columnViewportIndex As Integer, column As Integer)
             _leftCol = column
-            SheetChanged(ActiveSheet)
-        End Sub
-
-        Public Sub SetViewportTopRow(rowViewportIndex As Integer, columnViewportIndex As Integer, row As Integer)
-            _topRow = row
             SheetChanged(ActiveSheet)
         End Sub
 

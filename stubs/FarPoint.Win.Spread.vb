@@ -23,13 +23,10 @@ Namespace FarPoint.Win.Spread
     Public Enum ScrollBarPolicy
         AsNeeded = 0
         Always = 1
-        Never = 2
     End Enum
 
     Public Enum ScrollBarTrackPolicy
         Off = 0
-        Vertical = 1
-        Horizontal = 2
         Both = 3
     End Enum
 
@@ -37,28 +34,21 @@ Namespace FarPoint.Win.Spread
         Off = 0
         Floating = 1
         Fixed = 2
-        FixedFocus = 3
     End Enum
 
     <Flags>
     Public Enum SelectionBlockOptions
         None = 0
         Cells = 1
-        Rows = 2
-        Columns = 4
-        Sheet = 8
     End Enum
 
     Public Enum BorderCollapse
         Separate = 0
         Collapse = 1
-        Enhanced = 2
     End Enum
 
     Public Enum GridLines
         None = 0
-        Horizontal = 1
-        Vertical = 2
         Both = 3
     End Enum
 
@@ -70,9 +60,6 @@ Namespace FarPoint.Win.Spread
 
     Public Enum NoteIndicatorPosition
         TopRight = 0
-        TopLeft = 1
-        BottomRight = 2
-        BottomLeft = 3
     End Enum
 
     Public Enum InputMapMode
@@ -93,25 +80,15 @@ Namespace FarPoint.Win.Spread
     ''' <summary>既定のスタイル（ヘッダ、データ領域、角など）</summary>
     Public Class StyleInfo
         Public Property BackColor As Color = Color.Empty
-        Public Property ForeColor As Color = Color.Empty
         Public Property NoteIndicatorColor As Color = Color.Red
         Public Property Parent As String = String.Empty
         Public Property Border As FarPoint.Win.Border
-        Public Property Font As Font
     End Class
 
     ''' <summary>シートの外観</summary>
     Public Class SheetSkin
-        Public Property Name As String
         Public Property BackColor As Color
-        Public Property CellBackColor As Color
-        Public Property CellForeColor As Color
         Public Property GridLineColor As Color
-        Public Property GridLines As GridLines
-        Public Property HeaderBackColor As Color
-        Public Property HeaderForeColor As Color
-        Public Property SelectionBackColor As Color
-        Public Property SelectionForeColor As Color
 
         Public Sub New(name As String, backColor As Color, cellBackColor As Color, cellForeColor As Color, gridLineColor As Color,
                        gridLines As GridLines, headerBackColor As Color, headerForeColor As Color, selectionBackColor As Color,
@@ -120,16 +97,8 @@ Namespace FarPoint.Win.Spread
                        flag5 As Boolean, flag6 As Boolean, flag7 As Boolean, flag8 As Boolean,
                        rowHeaderStyle As String, columnFooterStyle As String, columnHeaderStyle As String,
                        dataAreaStyle As String, cornerStyle As String)
-            Me.Name = name
             Me.BackColor = backColor
-            Me.CellBackColor = cellBackColor
-            Me.CellForeColor = cellForeColor
             Me.GridLineColor = gridLineColor
-            Me.GridLines = gridLines
-            Me.HeaderBackColor = headerBackColor
-            Me.HeaderForeColor = headerForeColor
-            Me.SelectionBackColor = selectionBackColor
-            Me.SelectionForeColor = selectionForeColor
         End Sub
     End Class
 #End Region
@@ -163,7 +132,6 @@ Namespace FarPoint.Win.Spread
         Public Shared ReadOnly StartEditing As New SpreadActions("StartEditing")
         Public Shared ReadOnly MoveToNextRow As New SpreadActions("MoveToNextRow")
         Public Shared ReadOnly MoveToNextColumn As New SpreadActions("MoveToNextColumn")
-        Public Shared ReadOnly None As New SpreadActions("None")
 
         Public ReadOnly Property Name As String
 
@@ -189,10 +157,6 @@ Namespace FarPoint.Win.Spread
             If _map.TryGetValue(keystroke, a) Then Return a
             Return Nothing
         End Function
-
-        Public Sub Remove(keystroke As Keystroke)
-            _map.Remove(keystroke)
-        End Sub
     End Class
 #End Region
 
@@ -202,21 +166,13 @@ Namespace FarPoint.Win.Spread
 
         Public ReadOnly Property Row As Integer
         Public ReadOnly Property Column As Integer
-        Public ReadOnly Property X As Integer
-        Public ReadOnly Property Y As Integer
-        Public ReadOnly Property Button As MouseButtons
         Public ReadOnly Property ColumnHeader As Boolean
-        Public ReadOnly Property RowHeader As Boolean
         Public Property Cancel As Boolean
 
         Public Sub New(row As Integer, column As Integer, x As Integer, y As Integer, button As MouseButtons, columnHeader As Boolean, rowHeader As Boolean)
             Me.Row = row
             Me.Column = column
-            Me.X = x
-            Me.Y = y
-            Me.Button = button
             Me.ColumnHeader = columnHeader
-            Me.RowHeader = rowHeader
         End Sub
     End Class
 
@@ -249,26 +205,17 @@ Namespace FarPoint.Win.Spread
 
         Public ReadOnly Property Row As Integer
         Public ReadOnly Property Column As Integer
-        Public ReadOnly Property EditingControl As Control
 
         Public Sub New(row As Integer, column As Integer, editingControl As Control)
             Me.Row = row
             Me.Column = column
-            Me.EditingControl = editingControl
         End Sub
     End Class
 
     Public Class SubEditorOpeningEventArgs
         Inherits EventArgs
 
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Column As Integer
         Public Property Cancel As Boolean
-
-        Public Sub New(row As Integer, column As Integer)
-            Me.Row = row
-            Me.Column = column
-        End Sub
     End Class
 
     Public Class ClipboardPastedEventArgs
@@ -342,19 +289,6 @@ Namespace FarPoint.Win.Spread
             Me.ColumnIndex = columnIndex
         End Sub
 
-        ''' <summary>行位置（ヘッダ行または行）</summary>
-        Public ReadOnly Property Row As Integer
-            Get
-                Return If(OwnerRow Is Nothing, -1, OwnerRow.Index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Column As Integer
-            Get
-                Return ColumnIndex
-            End Get
-        End Property
-
         Private ReadOnly Property OwnerColumn As Column
             Get
                 If Header IsNot Nothing Then Return Nothing
@@ -425,8 +359,6 @@ Namespace FarPoint.Win.Spread
                 _imeMode = Nothing
                 _font = Nothing
                 _cellType = Nothing
-                Note = Nothing
-                Tag = Nothing
             End If
         End Sub
 
@@ -560,9 +492,7 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Public Property Border As FarPoint.Win.Border
-        Public Property Note As String
         Public Property NoteIndicatorPosition As NoteIndicatorPosition
-        Public Property Tag As Object
         Public Property TabStop As Boolean = True
         Public Property VisualStyles As FarPoint.Win.VisualStyles
     End Class
@@ -584,7 +514,6 @@ Namespace FarPoint.Win.Spread
         Public Property VerticalAlignment As CellVerticalAlignment
         Public Property CellType As ICellType
         Public Property Font As Font
-        Public Property Label As String
         Public Property VisualStyles As FarPoint.Win.VisualStyles
 
         Friend Sub New(sheet As SheetView, height As Single)
@@ -716,12 +645,6 @@ Namespace FarPoint.Win.Spread
         Public Function [Get](index As Integer) As Column
             Return Item(index)
         End Function
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
     End Class
 
     Public Class RowCollection
@@ -979,8 +902,6 @@ Namespace FarPoint.Win.Spread
         Public Property FrozenColumnCount As Integer
         Public Property ColumnHeaderAutoSortIndex As Integer
         Public Property DataAutoHeadings As Boolean = True
-        Public Property DataAutoSizeColumns As Boolean = True
-        Public Property AutoGenerateColumns As Boolean = True
 
         Public ReadOnly Property ColumnHeader As SheetHeader
             Get
@@ -1206,15 +1127,6 @@ Namespace FarPoint.Win.Spread
             Return cell
         End Function
 
-        ''' <summary>セルが既にあれば返す（描画用：作らない）</summary>
-        Friend Function PeekCell(header As SheetHeader, row As Integer, column As Integer) As Cell
-            Dim rows As List(Of Row) = If(header Is Nothing, RowList, header.RowList)
-            If row < 0 OrElse row >= rows.Count Then Return Nothing
-            Dim cell As Cell = Nothing
-            rows(row).CellMap.TryGetValue(column, cell)
-            Return cell
-        End Function
-
         Friend Sub RegisterSpan(cell As Cell)
             If cell.OwnerRow Is Nothing Then Return
             If cell.RowSpan > 1 OrElse cell.ColumnSpan > 1 Then
@@ -1284,21 +1196,9 @@ Namespace FarPoint.Win.Spread
             If Owner IsNot Nothing Then Owner.ActiveCellMoved(Me)
         End Sub
 
-        Public ReadOnly Property ActiveCell As Cell
-            Get
-                Return GetCell(Nothing, _activeRow, _activeColumn)
-            End Get
-        End Property
-
         Public ReadOnly Property ActiveRow As Row
             Get
                 Return Rows(_activeRow)
-            End Get
-        End Property
-
-        Public ReadOnly Property ActiveColumn As Column
-            Get
-                Return Columns(_activeColumn)
             End Get
         End Property
 
@@ -1321,13 +1221,6 @@ Namespace FarPoint.Win.Spread
             _selections.Clear()
             Repaint()
         End Sub
-
-        Public Function IsSelected(row As Integer, column As Integer) As Boolean
-            For Each s As CellRange In _selections
-                If s.Contains(row, column) Then Return True
-            Next
-            Return False
-        End Function
 #End Region
 
 #Region "データ連結"

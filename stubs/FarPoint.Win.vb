@@ -10,7 +10,6 @@ Namespace FarPoint.Win
     ''' <summary>ビジュアルスタイル</summary>
     Public Enum VisualStyles
         Auto = 0
-        [On] = 1
         Off = 2
     End Enum
 
@@ -18,7 +17,6 @@ Namespace FarPoint.Win
     Public Enum ButtonTextAlign
         TextLeftPictRight = 0
         TextRightPictLeft = 1
-        TextTopPictBottom = 2
         TextBottomPictureTop = 3
     End Enum
 
@@ -26,7 +24,6 @@ Namespace FarPoint.Win
     Public Enum FocusRectangle
         None = 0
         Text = 1
-        Picture = 2
     End Enum
 
     ''' <summary>セル境界線の共通の基底</summary>

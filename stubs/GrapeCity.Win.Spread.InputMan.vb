@@ -5,7 +5,6 @@ Namespace GrapeCity.Win.Spread.InputMan.CellType
     Public Enum EllipsisMode
         None = 0
         EllipsisEnd = 1
-        EllipsisPath = 2
     End Enum
 
     ''' <summary>折り返し方法</summary>

@@ -15,22 +15,10 @@ Public Class A_SubstanceGSelect
 #Region "メンバー変数"
     Private comLanguage As CommonLanguageManager
 
-    'ファイルバージョン
-    Private strVer As String
     '選択行のCAS番号
     Private strCasNo As String
     '設定先の行位置
     Private intRow As Integer
-    '選択行の適用除外情報
-    Private strELVInapplicability As String
-    Private strRoHSInapplicability As String
-    Private strLR05Inapplicability As String
-    Private strLR07Inapplicability As String
-    Private strELVTerm As String
-    Private strRoHSTerm As String
-    Private strRoHSAllCategory As String
-    Private strELVSelectKbn As String
-    Private strRoHSSelectKbn As String
 
     '物質マスタ
     Private dtbSubstance As CommonDataSet.MaterialDataTableDataTable
@@ -66,18 +54,8 @@ Public Class A_SubstanceGSelect
             ' この呼び出しは、Windows フォーム デザイナで必要です。
             InitializeComponent()
 
-            strVer = pstrVer
             strCasNo = pstrCasNo
             intRow = pintRow
-            strELVInapplicability = pstrELVInapplicability
-            strRoHSInapplicability = pstrRoHSInapplicability
-            strLR05Inapplicability = pstrLR05Inapplicability
-            strLR07Inapplicability = pstrLR07Inapplicability
-            strELVTerm = pstrELVTerm
-            strRoHSTerm = pstrRoHSTerm
-            strRoHSAllCategory = pstrRoHSAllCategory
-            strELVSelectKbn = pstrELVSelectKbn
-            strRoHSSelectKbn = pstrRoHSSelectKbn
 
         Catch ex As Exception
             Throw ex

@@ -15,9 +15,6 @@ Public NotInheritable Class CommonUtils
     ''' メッセージボタン（値は MessageBoxButtons と同じ）
     ''' </summary>
     Public Enum eFncButton As Integer
-        OK = 0
-        OKCancel = 1
-        YesNoCancel = 3
         YesNo = 4
     End Enum
 
@@ -25,9 +22,6 @@ Public NotInheritable Class CommonUtils
     ''' メッセージボタン（値は MessageBoxButtons と同じ）
     ''' </summary>
     Public Enum enmFuncMsgButt As Integer
-        OK = 0
-        OKCancel = 1
-        YesNoCancel = 3
         YesNo = 4
     End Enum
 
