@@ -4,11 +4,6 @@ Imports FarPoint.Win.Spread
 
 Public Class CompoundingTests
 
-    Private Shared Function Msg(id As String) As String
-        Dim text As String = String.Empty
-        CommonUtils.P_FuncMsgGet(id, text)
-        Return text
-    End Function
 
     ' A declaration file written through the program's own writer: one product with one part of
     ' one material holding one substance, in the given import status ("1" = output).

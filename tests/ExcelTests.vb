@@ -20,42 +20,6 @@ Public Class ExcelTests
         Return main
     End Function
 
-    ' A declaration written through the program's own writer: layer Body, part Case, 2 g of steel
-    ' holding 5 % lead.
-    Private Shared Function Declaration(folder As String) As String
-        Dim file = Path.Combine(folder, "P-001.xml")
-        Dim product = New CommonDataSet.ProductDataTableDataTable().NewProductDataTableRow()
-        product.製品名 = "Product A"
-        product.製品品番 = "P-001"
-        Dim parts As New CommonDataSet.IngredientInfoDataTableDataTable
-        Dim part = parts.NewIngredientInfoDataTableRow()
-        part.階層名称 = "Body"
-        part.階層員数 = "1"
-        part.部品名称 = "Case"
-        part.部品員数 = "1"
-        part.材質分類ID = "M01"
-        part.材質分類記号 = "C01"
-        part.材質質量 = "2"
-        part.材質単位 = "g"
-        part.CAS番号 = "7439-92-1"
-        part.含有率 = "5"
-        part.NewClassNo = 1
-        part.NewPartsNo = 1
-        part.NewQualiNo = 1
-        parts.Rows.Add(part)
-        Dim err As String = String.Empty
-        Assert.True(CommonXMLFileNORREZA.funcblnWriteXml(file, New CommonXMLFileNORREZA.struBaseInfo, New CommonXMLFileNORREZA.struClientInfo,
-                                                         New CommonXMLFileNORREZA.struConfirmerInfo, New CommonXMLFileNORREZA.struPublisherInfo,
-                                                         product, parts, Nothing, err), err)
-        Return file
-    End Function
-
-    Private Shared Function Msg(id As String) As String
-        Dim text As String = String.Empty
-        CommonUtils.P_FuncMsgGet(id, text)
-        Return text
-    End Function
-
     ' Works IMH01 (shown with ShowDialog or Show): clicks one of its buttons once the dialog answerer has
     ' moved on, so the dialogs the button opens are answered in turn.
     Private Shared Function Press(button As String) As Action(Of Form)
@@ -88,7 +52,7 @@ Public Class ExcelTests
     Public Sub I9_IngredientInfoOutputOpensWorkbook()
         Dim main = MainWithRow()
         Dim sheet = Ctl(Of SheetView)(main, "BasicSpread_Sheet")
-        sheet.Cells(0, 21).Value = Declaration(WorkFolder("i9"))
+        sheet.Cells(0, 21).Value = Declaration(WorkFolder("i9"), "5", "7439-92-1")
         sheet.Cells(0, 23).Value = "2"
         Dim ingredient As A_IngredientInfo
         Using New Dialogs()

@@ -6,43 +6,6 @@ Imports FarPoint.Win.Spread
 ' main screen and left through its navigation buttons only (closing it otherwise ends the process).
 Public Class IngredientTests
 
-    Private Shared Function Msg(id As String) As String
-        Dim text As String = String.Empty
-        CommonUtils.P_FuncMsgGet(id, text)
-        Return text
-    End Function
-
-    ' A declaration written through the program's own writer: layer Body, part Case, one stainless
-    ' steel material (M01/C01) of 2 g holding the given substances.
-    Private Shared Function Declaration(folder As String, ParamArray casNumbers() As String) As String
-        Dim file = Path.Combine(folder, "P-001.xml")
-        Dim product = New CommonDataSet.ProductDataTableDataTable().NewProductDataTableRow()
-        product.製品名 = "Product A"
-        product.製品品番 = "P-001"
-        Dim parts As New CommonDataSet.IngredientInfoDataTableDataTable
-        For Each cas In casNumbers
-            Dim part = parts.NewIngredientInfoDataTableRow()
-            part.階層名称 = "Body"
-            part.階層員数 = "1"
-            part.部品名称 = "Case"
-            part.部品員数 = "1"
-            part.材質分類ID = "M01"
-            part.材質分類記号 = "C01"
-            part.材質質量 = "2"
-            part.材質単位 = "g"
-            part.CAS番号 = cas
-            part.含有率 = "0.1"
-            part.NewClassNo = 1
-            part.NewPartsNo = 1
-            part.NewQualiNo = 1
-            parts.Rows.Add(part)
-        Next
-        Dim err As String = String.Empty
-        Assert.True(CommonXMLFileNORREZA.funcblnWriteXml(file, New CommonXMLFileNORREZA.struBaseInfo, New CommonXMLFileNORREZA.struClientInfo,
-                                                         New CommonXMLFileNORREZA.struConfirmerInfo, New CommonXMLFileNORREZA.struPublisherInfo,
-                                                         product, parts, Nothing, err), err)
-        Return file
-    End Function
 
     ' The parts the declaration file holds now, read with the program's own reader.
     Private Shared Function SavedParts(xml As String) As CommonDataSet.IngredientInfoDataTableDataTable
@@ -125,7 +88,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I1_OpenReadsTheRowsDeclarationIntoTheGrid()
         Dim main = LoadMainScreen()
-        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i1"), "7439-92-1"))
+        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i1"), "0.1", "7439-92-1"))
 
         Assert.False(main.Visible)
         Assert.Equal("P-001", Ctl(Of TextBox)(ing, "txt_ProductNo").Text)
@@ -144,7 +107,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I2_HeaderButtonsBuildTheCompositionDeleteAndClearAll()
         Dim main = LoadMainScreen()
-        Dim xml = Declaration(WorkFolder("i2"), "7439-92-1")
+        Dim xml = Declaration(WorkFolder("i2"), "0.1", "7439-92-1")
         Dim ing = OpenIngredient(main, xml)
         Dim g = Grid(ing)
 
@@ -179,7 +142,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I3_MaterialPickedInQualityMaterialSelect()
         Dim main = LoadMainScreen()
-        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i3"), "7439-92-1"))
+        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i3"), "0.1", "7439-92-1"))
 
         HeaderClick(ing, 0, 4, 4, New Action(Of Form)(
             Sub(f)
@@ -199,7 +162,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I4_SubstancePickedInSubstanceSelect()
         Dim main = LoadMainScreen()
-        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i4"), "7439-92-1"))
+        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i4"), "0.1", "7439-92-1"))
 
         HeaderClick(ing, 0, 12, 11, New Action(Of Form)(
             Sub(f)
@@ -222,7 +185,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I5_ExemptionsAndUseCodesPickedByDoubleClick()
         Dim main = LoadMainScreen()
-        Dim xml = Declaration(WorkFolder("i5"), "7439-92-1", "1763-23-1")
+        Dim xml = Declaration(WorkFolder("i5"), "0.1", "7439-92-1", "1763-23-1")
         Dim ing = OpenIngredient(main, xml)
 
         DoubleClick(ing, 0, 21, PickFromList("ListView1", "1(a)"))           ' lead: ELV
@@ -241,7 +204,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I6_ErrorCheckListsMissingExemptions()
         Dim main = LoadMainScreen()
-        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i6"), "7439-92-1"))
+        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i6"), "0.1", "7439-92-1"))
 
         Using d As New Dialogs()
             Click(ing, "btn_ErrChk")
@@ -265,7 +228,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I7_ConfirmAndRelease()
         Dim main = LoadMainScreen()
-        Dim xml = Declaration(WorkFolder("i7"), "7439-89-6")
+        Dim xml = Declaration(WorkFolder("i7"), "0.1", "7439-89-6")
         Dim ing = OpenIngredient(main, xml)
         Dim time = Ctl(Of TextBox)(ing, "txt_DecisionTime")
         Grid(ing).Cells(0, 15).Value = True     ' iron is under no regulation: reported by choice
@@ -293,7 +256,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub ErrorsStopConfirmation()
         Dim main = LoadMainScreen()
-        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i7e"), "7439-92-1"))
+        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i7e"), "0.1", "7439-92-1"))
 
         Using d As New Dialogs(DialogResult.OK, DialogResult.OK)
             Click(ing, "btn_Decision")
@@ -308,7 +271,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub I8_UpdateSubstanceInfoRefreshesRowsFromTheMaster()
         Dim main = LoadMainScreen()
-        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i8"), "7439-92-1"))
+        Dim ing = OpenIngredient(main, Declaration(WorkFolder("i8"), "0.1", "7439-92-1"))
         CommonUtils.P_strSubStanceCurVersion = "0.00.00"
         Rows(ing)(0).LR03 = String.Empty
 
@@ -328,7 +291,7 @@ Public Class IngredientTests
         CommonUtils.P_boolNoDispMsgFlg = False
         Try
             Dim main = LoadMainScreen()
-            Dim xml = Declaration(WorkFolder("i10"), "7439-89-6")
+            Dim xml = Declaration(WorkFolder("i10"), "0.1", "7439-89-6")
             Dim ing = OpenIngredient(main, xml)
             Dim notices As New List(Of String)
             Grid(ing).Cells(0, 13).Value = "0.5"
@@ -368,7 +331,7 @@ Public Class IngredientTests
     <Fact>
     Public Sub B18_CtrlFFindsInTheIngredientGrid()
         Dim main = LoadMainScreen()
-        Dim ing = OpenIngredient(main, Declaration(WorkFolder("b18i"), "7439-92-1"))
+        Dim ing = OpenIngredient(main, Declaration(WorkFolder("b18i"), "0.1", "7439-92-1"))
         Grid(ing).SetActiveCell(0, 0)
 
         Using New Dialogs(New Action(Of Form)(Sub(f)

@@ -18,11 +18,6 @@ Public Class MainScreenFileTests
         Return Ctl(Of SheetView)(main, "BasicSpread_Sheet")
     End Function
 
-    Private Shared Function Msg(id As String) As String
-        Dim text As String = String.Empty
-        CommonUtils.P_FuncMsgGet(id, text)
-        Return text
-    End Function
 
     Private Shared Function ProductNos(main As A_BasicInfo) As String()
         Dim s = Sheet(main)

@@ -287,12 +287,6 @@ Public Class MainScreenTests
         Assert.False(Directory.Exists(temp))
     End Sub
 
-    ''' <summary>A message text from the language file, with its {0} filled.</summary>
-    Private Shared Function Msg(id As String, Optional param As String = "") As String
-        Dim text As String = Nothing
-        CommonUtils.P_FuncMsgGet(id, param, "", "", text)
-        Return text
-    End Function
 
     ''' <summary>Works a modal form once the Dialogs timer has handed it over, so message boxes it opens are answered too.</summary>
     Private Shared Function Later(work As Action(Of Form)) As Action(Of Form)

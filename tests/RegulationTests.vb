@@ -7,11 +7,6 @@ Imports FarPoint.Win.Spread
 ' leaves it through btn_BasicInfo.
 Public Class RegulationTests
 
-    Private Shared Function Msg(id As String) As String
-        Dim text As String = String.Empty
-        CommonUtils.P_FuncMsgGet(id, text)
-        Return text
-    End Function
 
     Private Shared Function MainSheet() As SheetView
         Return Ctl(Of SheetView)(DefaultForm(Of A_BasicInfo)(), "BasicSpread_Sheet")

@@ -119,6 +119,47 @@ Public Module TestHost
         Return main
     End Function
 
+    ''' <summary>
+    ''' A declaration P-001 written through the program's own writer: layer Body, part Case, one
+    ''' stainless steel material (M01/C01) of 2 g holding each given substance at the given percent.
+    ''' </summary>
+    Public Function Declaration(folder As String, percent As String, ParamArray casNumbers() As String) As String
+        Dim file = Path.Combine(folder, "P-001.xml")
+        Dim product = New CommonDataSet.ProductDataTableDataTable().NewProductDataTableRow()
+        product.製品名 = "Product A"
+        product.製品品番 = "P-001"
+        Dim parts As New CommonDataSet.IngredientInfoDataTableDataTable
+        For Each cas In casNumbers
+            Dim part = parts.NewIngredientInfoDataTableRow()
+            part.階層名称 = "Body"
+            part.階層員数 = "1"
+            part.部品名称 = "Case"
+            part.部品員数 = "1"
+            part.材質分類ID = "M01"
+            part.材質分類記号 = "C01"
+            part.材質質量 = "2"
+            part.材質単位 = "g"
+            part.CAS番号 = cas
+            part.含有率 = percent
+            part.NewClassNo = 1
+            part.NewPartsNo = 1
+            part.NewQualiNo = 1
+            parts.Rows.Add(part)
+        Next
+        Dim err As String = String.Empty
+        Assert.True(CommonXMLFileNORREZA.funcblnWriteXml(file, New CommonXMLFileNORREZA.struBaseInfo, New CommonXMLFileNORREZA.struClientInfo,
+                                                         New CommonXMLFileNORREZA.struConfirmerInfo, New CommonXMLFileNORREZA.struPublisherInfo,
+                                                         product, parts, Nothing, err), err)
+        Return file
+    End Function
+
+    ''' <summary>A message text from the language file, with its {0} filled.</summary>
+    Public Function Msg(id As String, Optional param As String = "") As String
+        Dim text As String = Nothing
+        CommonUtils.P_FuncMsgGet(id, param, "", "", text)
+        Return text
+    End Function
+
     ''' <summary>A fresh folder for one test's files.</summary>
     Public Function WorkFolder(name As String) As String
         Dim folder = Path.Combine(Path.GetTempPath(), "norreza-tests", name)
