@@ -26,7 +26,6 @@ Partial Class A_ClientInfo
         Me.btn_C_DevelopsForm = New System.Windows.Forms.Button()
         Me.btn_C_RegistersForm = New System.Windows.Forms.Button()
         Me.btn_OK = New System.Windows.Forms.Button()
-        Me.btn_Cancel = New System.Windows.Forms.Button()
         Me.lbl_Message = New System.Windows.Forms.Label()
         Me.lbl_C_Item = New System.Windows.Forms.Label()
         Me.lbl_C_English = New System.Windows.Forms.Label()
@@ -118,18 +117,6 @@ Partial Class A_ClientInfo
         Me.btn_OK.TabIndex = 3
         Me.btn_OK.Text = "OK"
         Me.btn_OK.UseVisualStyleBackColor = False
-        '
-        'btn_Cancel
-        '
-        Me.btn_Cancel.BackColor = System.Drawing.Color.FromArgb(CType(CType(248, Byte), Integer), CType(CType(248, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.btn_Cancel.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.btn_Cancel.Font = New System.Drawing.Font("メイリオ", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btn_Cancel.Location = New System.Drawing.Point(600, 2)
-        Me.btn_Cancel.Name = "btn_Cancel"
-        Me.btn_Cancel.Size = New System.Drawing.Size(139, 26)
-        Me.btn_Cancel.TabIndex = 4
-        Me.btn_Cancel.Text = "キャンセル"
-        Me.btn_Cancel.UseVisualStyleBackColor = False
         '
         'lbl_Message
         '
@@ -681,7 +668,6 @@ Partial Class A_ClientInfo
         Me.Controls.Add(Me.btn_C_DevelopsForm)
         Me.Controls.Add(Me.btn_C_RegistersForm)
         Me.Controls.Add(Me.btn_OK)
-        Me.Controls.Add(Me.btn_Cancel)
         Me.Controls.Add(Me.lbl_Message)
         Me.Controls.Add(Me.lbl_C_Item)
         Me.Controls.Add(Me.lbl_C_English)
@@ -734,7 +720,6 @@ Partial Class A_ClientInfo
     Friend WithEvents btn_C_DevelopsForm As System.Windows.Forms.Button
     Friend WithEvents btn_C_RegistersForm As System.Windows.Forms.Button
     Friend WithEvents btn_OK As System.Windows.Forms.Button
-    Friend WithEvents btn_Cancel As System.Windows.Forms.Button
     Friend WithEvents lbl_Message As System.Windows.Forms.Label
     Friend WithEvents lbl_C_Item As System.Windows.Forms.Label
     Friend WithEvents lbl_C_English As System.Windows.Forms.Label

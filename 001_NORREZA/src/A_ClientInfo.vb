@@ -412,7 +412,7 @@ Public Class A_ClientInfo
     End Sub
 #End Region
 
-#Region "OK・キャンセル・閉じる"
+#Region "OK・閉じる"
     ''' <summary>
     ''' OKボタン: 入力内容を確定し、会社名・依頼者名を基本情報画面に返して画面を隠す
     ''' </summary>
@@ -439,28 +439,7 @@ Public Class A_ClientInfo
     End Sub
 
     ''' <summary>
-    ''' キャンセルボタン: 開いた時点の内容に戻して画面を隠す
-    ''' </summary>
-    Private Sub subBtnCancelClick(sender As Object, e As EventArgs) Handles btn_Cancel.Click
-        Loggers.Out().Info("subBtnCancelClick(Object,EventArgs) start")
-
-        Try
-            subReflectClientInfo()
-
-            Me.Hide()
-            Owner.BringToFront()
-
-        Catch ex As Exception
-            Loggers.Out().Error(ex.ToString())
-            errorContent = ex
-            P_FuncMsgDisp("AE00198", 0, "")
-        Finally
-            Loggers.Out().Info("subBtnCancelClick(Object,EventArgs) end")
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' FormClosing: ×ボタンはキャンセルと同じ(破棄せず隠す)
+    ''' FormClosing: ×ボタンは開いた時点の内容に戻して隠す(破棄しない)
     ''' </summary>
     Private Sub subAClientInfoFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Loggers.Out().Info("subAClientInfoFormClosing(Object,FormClosingEventArgs) start")
