@@ -132,8 +132,28 @@ Namespace FarPoint.Win.Spread.CellType
     Public Class ComboBoxCellType
         Inherits BaseCellType
 
-        Public Property Items As String() = New String() {}
-        Public Property ItemData As String() = New String() {}
+        Private _items As String() = New String() {}
+        Private _itemData As String() = New String() {}
+
+        ''' <summary>表示項目（渡された配列の写しを持つ）</summary>
+        Public Property Items As String()
+            Get
+                Return _items
+            End Get
+            Set(value As String())
+                _items = If(value Is Nothing, Nothing, CType(value.Clone(), String()))
+            End Set
+        End Property
+
+        ''' <summary>項目の値（渡された配列の写しを持つ）</summary>
+        Public Property ItemData As String()
+            Get
+                Return _itemData
+            End Get
+            Set(value As String())
+                _itemData = If(value Is Nothing, Nothing, CType(value.Clone(), String()))
+            End Set
+        End Property
         Public Property EditorValue As EditorValue = EditorValue.String
         Public Property Editable As Boolean
 

@@ -731,6 +731,7 @@ Namespace FarPoint.Win.Spread
                     End If
                     If (ModifierKeys And Keys.Control) <> Keys.Control Then s.ClearSelection()
                     MoveActiveCell(r, c, False)
+                    s.AddSelection(r, c, 1, 1)
                     _dragAnchor = New Point(c, r)
                     RaiseEvent CellClick(Me, New CellClickEventArgs(r, c, e.X, e.Y, e.Button, False, False))
                     If e.Button <> MouseButtons.Left OrElse r >= s.RowCount Then Return

@@ -42,20 +42,20 @@ Public Class IngredientTests
         Return CType(Member(ing, "DetailDataSet"), CommonDataSet).IngredientInfoDataTable
     End Function
 
-    ' A click on a button of the grid's header (row 2 holds the add and select buttons) with the
-    ' given cell active.
+    ' A click on a button of the grid's header (row 2 holds the add and select buttons) after a
+    ' click on the given cell.
     Private Shared Sub HeaderClick(ing As A_IngredientInfo, row As Integer, column As Integer, header As Integer, ParamArray answers() As Object)
-        Grid(ing).SetActiveCell(row, column)
+        Dim spread = Ctl(Of FpSpread)(ing, "IngredientSpread")
+        ClickCell(spread, row, column)
         Using New Dialogs(answers)
-            Invoke(ing, "IngredientSpread_CellClick", Member(ing, "IngredientSpread"), New CellClickEventArgs(2, header, 0, 0, MouseButtons.Left, True, False))
+            ClickCell(spread, 2, header, header:=True)
         End Using
     End Sub
 
     ' A double-click on a cell; work answers the selection form it opens.
     Private Shared Sub DoubleClick(ing As A_IngredientInfo, row As Integer, column As Integer, work As Action(Of Form))
-        Grid(ing).SetActiveCell(row, column)
         Using New Dialogs(work)
-            Invoke(ing, "IngredientSpread_CellDoubleClick", Member(ing, "IngredientSpread"), New CellClickEventArgs(row, column, 0, 0, MouseButtons.Left, False, False))
+            ClickCell(Ctl(Of FpSpread)(ing, "IngredientSpread"), row, column, clicks:=2)
         End Using
     End Sub
 
@@ -120,7 +120,7 @@ Public Class IngredientTests
                      Enumerable.Range(0, 5).Select(Function(r) String.Join("|", {0, 2, 5}.Select(Function(c) g.Cells(r, c).Text))).ToArray())
         Assert.Equal("", g.Cells(1, 12).Text)
 
-        g.SetActiveCell(3, 0)
+        ClickCell(Ctl(Of FpSpread)(ing, "IngredientSpread"), 3, 0)
         Using New Dialogs(DialogResult.OK)
             Click(ing, "btn_Delete")
         End Using
@@ -332,7 +332,7 @@ Public Class IngredientTests
     Public Sub B18_CtrlFFindsInTheIngredientGrid()
         Dim main = LoadMainScreen()
         Dim ing = OpenIngredient(main, Declaration(WorkFolder("b18i"), "0.1", "7439-92-1"))
-        Grid(ing).SetActiveCell(0, 0)
+        ClickCell(Ctl(Of FpSpread)(ing, "IngredientSpread"), 0, 0)
 
         Using New Dialogs(New Action(Of Form)(Sub(f)
                                                   Ctl(Of TextBox)(f, "txt_SearchText").Text = "7439-92-1"

@@ -157,29 +157,36 @@ Public Class MainScreenTests
         End Try
     End Sub
 
-    ' B16: the display language switches the main screen, its areas and its sub-screens, and is
-    ' kept in Article.INI; Japanese is restored at the end.
+    ' B16: the display language switches the main screen, its areas, its sub-screens and the
+    ' shown reporting unit (the value stays "piece"), and is kept in Article.INI; Japanese is
+    ' restored at the end.
     <Fact>
     Public Sub B16_DisplayLanguageEnglishChineseJapanese()
         Dim main = LoadMainScreen()
+        main.Show()
         Dim publish = CType(Member(main, "aPublishAuthorizerInfo"), Form)
         Dim ini = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Article.INI")
         Dim saved = File.ReadAllBytes(ini)
+        Dim unit = Ctl(Of SheetView)(main, "BasicSpread_Sheet").Cells(0, 9)
         Dim shown = Function() {Ctl(Of Button)(main, "btn_AddRow").Text, Ctl(Of CheckBox)(main, "chk_P_Eria_2").Text,
-                                Ctl(Of CheckBox)(main, "chk_P_Eria_3").Text, Ctl(Of Control)(publish, "lbl_P_CompanyName").Text}
+                                Ctl(Of CheckBox)(main, "chk_P_Eria_3").Text, Ctl(Of Control)(publish, "lbl_P_CompanyName").Text, unit.Value & "/" & unit.Text}
         Try
+            ' The first reporting unit is picked in the combo a click on the cell opens.
+            PickInCombo(Ctl(Of FpSpread)(main, "BasicSpread"), 0, 9, "個")
+            Assert.Equal("piece/個", shown()(4))
+
             Click(main, "mem_DispEng")
-            Assert.Equal({"Add rows", "EU", "China", "Company name"}, shown())
+            Assert.Equal({"Add rows", "EU", "China", "Company name", "piece/piece"}, shown())
             Assert.Contains("Language:English", main.Text)
             Dim lang As String = Nothing
             CommonUtils.P_FuncIniGetIniValue("LangInfo", "LangChice", ini, lang)
             Assert.Equal("English", lang)
 
             Click(main, "mem_DispChn")
-            Assert.Equal({"添加行", "欧盟", "中国", "公司名"}, shown())
+            Assert.Equal({"添加行", "欧盟", "中国", "公司名", "piece/个"}, shown())
 
             Click(main, "mem_DispJpn")
-            Assert.Equal({"行追加", "EU", "中国", "会社名"}, shown())
+            Assert.Equal({"行追加", "EU", "中国", "会社名", "piece/個"}, shown())
             Assert.Contains("Language:Japanese", main.Text)
         Finally
             CommonUtils.P_strLanName = "Japanese"

@@ -52,15 +52,18 @@ Public Class RegulationTests
         Return Enumerable.Range(0, sheet.RowCount).Select(Function(r) sheet.Cells(r, col).Text).ToArray()
     End Function
 
-    ' Chooses a verdict in column 8 as the combo does.
+    Private Shared Function Spread(reg As A_Regulation) As FpSpread
+        Return Ctl(Of FpSpread)(reg, "regulationFpSpread")
+    End Function
+
+    ' Chooses a verdict in the combo of column 8.
     Private Shared Sub Judge(reg As A_Regulation, row As Integer, verdict As String)
-        Grid(reg).Cells(row, 8).Value = verdict
-        Invoke(reg, "regulationFpSpread_ComboCloseUp", Member(reg, "regulationFpSpread"), New EditorNotifyEventArgs(row, 8, Nothing))
+        PickInCombo(Spread(reg), row, 8, verdict)
     End Sub
 
     ' The "all N" header cell of column 8 (header row 2), clicked as a person does.
     Private Shared Sub AllN(reg As A_Regulation)
-        Invoke(reg, "regulationFpSpreadCellClick", Member(reg, "regulationFpSpread"), New CellClickEventArgs(2, 8, 0, 0, MouseButtons.Left, True, False))
+        ClickCell(Spread(reg), 2, 8, header:=True)
     End Sub
 
     ' The regulation rows saved in the row's work XML, read back through the program's reader.
@@ -208,25 +211,26 @@ Public Class RegulationTests
         BackToMain(reg)
     End Sub
 
-    ' R6: btn_Put copies the selected row below it; btn_Del removes a copy but not the last row of an ID.
+    ' R6: btn_Put copies the row of the clicked cell below it; btn_Del removes a copy but not the
+    ' last row of an ID.
     <Fact>
     Public Sub R6_PutCopiesTheRowAndDelRemovesAllButTheLastOfAnId()
         Dim reg = OpenRegulation(LoadMainScreen(), 1)
         Dim sheet = Grid(reg)
 
-        sheet.AddSelection(1, 0, 1, sheet.ColumnCount)
+        ClickCell(Spread(reg), 1, 3)
         Click(reg, "btn_Put")
         Assert.Equal({"IEC-0001", "IEC-0002", "IEC-0002", "IEC-0007"}, Column(reg, 3).Take(4).ToArray())
         Assert.Equal(9, Ctl(Of CommonDataSet)(reg, "DetailDataSet").RegulationDataTable.Count)
 
-        sheet.ClearSelection() : sheet.AddSelection(2, 0, 1, sheet.ColumnCount)
+        ClickCell(Spread(reg), 2, 3)
         Using d As New Dialogs(DialogResult.OK)
             Click(reg, "btn_Del")
             Assert.Equal({Msg("AW10041")}, d.Messages)
         End Using
         Assert.Equal({"IEC-0001", "IEC-0002", "IEC-0007"}, Column(reg, 3).Take(3).ToArray())
 
-        sheet.ClearSelection() : sheet.AddSelection(1, 0, 1, sheet.ColumnCount)
+        ClickCell(Spread(reg), 1, 3)
         Using d As New Dialogs()
             Click(reg, "btn_Del")
             Assert.Equal({Msg("AE00236")}, d.Messages)
@@ -241,7 +245,6 @@ Public Class RegulationTests
     Public Sub R7_UseCodeChosenForTheAreaReportComesBackIntoTheRow()
         Dim reg = OpenRegulation(LoadMainScreen(), 1)
         Dim lead = Array.IndexOf(Column(reg, 3), "IEC-0002")
-        Grid(reg).AddSelection(lead, 12, 1, 1)
         Dim listed As String() = Nothing
 
         Using d As New Dialogs(New Action(Of Form)(
@@ -251,9 +254,12 @@ Public Class RegulationTests
                 If codes.Rows.Count = 0 Then f.Close() : Return
                 codes.ClearSelection()
                 codes.Rows(0).Selected = True
-                Click(f, "btn_Selection")
+                f.BeginInvoke(New Action(Sub()
+                                             Click(f, "btn_Selection")
+                                             If f.Visible Then f.Close()
+                                         End Sub))
             End Sub))
-            Invoke(reg, "regulationFpSpread_CellDoubleClick", Member(reg, "regulationFpSpread"), New CellClickEventArgs(lead, 12, 0, 0, MouseButtons.Left, False, False))
+            ClickCell(Spread(reg), lead, 12, clicks:=2)
             Assert.Empty(d.Messages)
         End Using
         Assert.Equal({"LR04/0202", "LR04/0203", "LR03/0101"}, listed)

@@ -13,9 +13,14 @@ Imports NORREZA
 Public Module TestHost
     Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>Calls a method of obj (private ones too) by name with the given arguments.</summary>
+    ''' <summary>Calls a method of obj (private ones of its base classes too) by name with the given arguments.</summary>
     Public Function Invoke(obj As Object, name As String, ParamArray args() As Object) As Object
-        Dim method = obj.GetType().GetMethods(AnyMember).First(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length)
+        Dim method As MethodInfo = Nothing
+        Dim t = obj.GetType()
+        Do While method Is Nothing
+            method = t.GetMethods(AnyMember Or BindingFlags.DeclaredOnly).FirstOrDefault(Function(m) m.Name = name AndAlso m.GetParameters().Length = args.Length)
+            t = t.BaseType
+        Loop
         Try
             Return method.Invoke(obj, args)
         Catch ex As TargetInvocationException
@@ -63,6 +68,32 @@ Public Module TestHost
         Else
             Invoke(item, "OnClick", EventArgs.Empty)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' A click on a grid cell (header: a cell of the column header) through the grid's mouse path,
+    ''' as a person does: the cell is scrolled into view and the left button goes down and up in its
+    ''' middle; with clicks:=2 it is pressed again as a double-click.
+    ''' </summary>
+    Public Sub ClickCell(grid As FarPoint.Win.Spread.FpSpread, row As Integer, column As Integer, Optional header As Boolean = False, Optional clicks As Integer = 1)
+        Invoke(grid, "EnsureVisible", If(header, -1, row), column)
+        Invoke(grid, "UpdateScrollBars")
+        Dim cell = CType(Invoke(grid, If(header, "HeaderRect", "CellRect"), grid.ActiveSheet, row, column, 1, 1), Rectangle)
+        Dim x = cell.X + cell.Width \ 2, y = cell.Y + cell.Height \ 2
+        For i = 1 To clicks
+            Invoke(grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, i, x, y, 0))
+            If i = 2 Then Invoke(grid, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, i, x, y, 0))
+            Invoke(grid, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, i, x, y, 0))
+        Next
+    End Sub
+
+    ''' <summary>Picks an entry of a combo cell in the list a click on the cell opens.</summary>
+    Public Sub PickInCombo(grid As FarPoint.Win.Spread.FpSpread, row As Integer, column As Integer, entry As String)
+        ClickCell(grid, row, column)
+        Dim combo = grid.Controls.OfType(Of ComboBox)().Single()
+        combo.SelectedItem = entry
+        combo.DroppedDown = False
+        Application.DoEvents()
     End Sub
 
     ''' <summary>The default instance of a form (My.Forms), the one the program's forms call.</summary>
