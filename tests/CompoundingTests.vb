@@ -74,7 +74,8 @@ Public Class CompoundingTests
         Return Ctl(Of CommonDataSet)(comp, "DetailDataSet").CompoundingDataTable
     End Function
 
-    ' C1: a declaration .xml and a .shai of two more are added; each becomes a row of the grid.
+    ' C1: a declaration .xml and a .shai of three more are added; each becomes a row of the grid,
+    ' the package's in name order.
     <Fact>
     Public Sub C1_AddXmlAndShaiFiles()
         Dim folder = WorkFolder("c1")
@@ -82,7 +83,8 @@ Public Class CompoundingTests
         Dim inner = Directory.CreateDirectory(Path.Combine(folder, "shai")).FullName
         Declaration(inner, "P-2")
         Declaration(inner, "P-3")
-        Dim shai = Path.Combine(folder, "two.shai")
+        Declaration(inner, "P-4")
+        Dim shai = Path.Combine(folder, "three.shai")
         CommonCompressFiles.subCompressed(inner, shai)
 
         Dim main = LoadMainScreen()
@@ -91,9 +93,9 @@ Public Class CompoundingTests
         Add(comp, shai)
 
         Dim sheet = Ctl(Of SheetView)(comp, "CompoundSpread_Sheet")
-        Assert.Equal(3, sheet.RowCount)
-        Assert.Equal({"P-1.xml", "P-2.xml", "P-3.xml"}, Enumerable.Range(0, 3).Select(Function(r) CStr(sheet.Cells(r, 0).Value)).OrderBy(Function(n) n).ToArray())
-        Assert.Equal({"P-1", "P-2", "P-3"}, Table(comp).Select(Function(r) r.製品品番_製品情報).OrderBy(Function(n) n).ToArray())
+        Assert.Equal(4, sheet.RowCount)
+        Assert.Equal({"P-1.xml", "P-2.xml", "P-3.xml", "P-4.xml"}, Enumerable.Range(0, 4).Select(Function(r) CStr(sheet.Cells(r, 0).Value)).ToArray())
+        Assert.Equal({"P-1", "P-2", "P-3", "P-4"}, Table(comp).Select(Function(r) r.製品品番_製品情報).ToArray())
         Assert.True(Table(comp).All(Function(r) File.Exists(Path.Combine(ComCConstNORREZA.P_strTempPath, "iecTemp", r.新ファイル名))))
         BackToMain(comp)
         Assert.True(main.Visible)
@@ -109,7 +111,7 @@ Public Class CompoundingTests
         Dim sheet = Ctl(Of SheetView)(comp, "CompoundSpread_Sheet")
         Dim copyOfFirst = Path.Combine(ComCConstNORREZA.P_strTempPath, "iecTemp", Table(comp)(0).新ファイル名)
 
-        sheet.SetActiveCell(0, 0)
+        ClickCell(Ctl(Of FpSpread)(comp, "CompoundSpread"), 0, 0)
         Using d As New Dialogs(DialogResult.OK)
             Click(comp, "btn_Delete")
             Assert.Equal({Msg("AW10031")}, d.Messages)
@@ -118,7 +120,7 @@ Public Class CompoundingTests
         Assert.Equal("P-2.xml", CStr(sheet.Cells(0, 0).Value))
         Assert.False(File.Exists(copyOfFirst))
 
-        sheet.SetActiveCell(0, 0)
+        ClickCell(Ctl(Of FpSpread)(comp, "CompoundSpread"), 0, 0)
         Using d As New Dialogs(DialogResult.OK)
             Click(comp, "btn_Delete")
         End Using

@@ -32,27 +32,29 @@ Public Class MainScreenFileTests
     End Sub
 
     ' A main screen with a reference number, publisher info typed in A_PublishAuthorizerInfo and
-    ' handed back as its OK button does, and one ticked product row.
-    Private Shared Function MainWithRow(productNo As String) As A_BasicInfo
+    ' handed back as its OK button does, and a ticked product row for each product number.
+    Private Shared Function MainWithRow(ParamArray productNos() As String) As A_BasicInfo
         Dim main = ShownMainScreen()
-        Type(main, "txt_P_ReferenceNo", "REF-" & productNo)
+        Type(main, "txt_P_ReferenceNo", "REF-" & productNos(0))
         Dim publish = Member(main, "aPublishAuthorizerInfo")
         Type(publish, "txt_P_CompanyName_E", "Maker Ltd", "txt_PublisherName_E", "Pat Publisher", "txt_AuthorizerName_E", "Al Authorizer",
              "txt_P_DepartmentName_E", "Sales", "txt_P_Post_E", "Clerk", "txt_P_Mail", "p@maker.example", "txt_P_TelNo", "03-1234",
              "txt_A_DepartmentName_E", "Quality", "txt_A_Post_E", "Chief", "txt_A_Mail", "a@maker.example", "txt_A_TelNo", "03-5678")
         main.subSetHeadTitleInfo("Maker Ltd", "", "Pat Publisher", "", "Al Authorizer", "")
         Dim s = Sheet(main)
-        s.Cells(0, 0).Value = True
-        s.Cells(0, 3).Value = "Widget " & productNo
-        s.Cells(0, 4).Value = productNo
-        s.Cells(0, 5).Value = "Widget Works"
-        s.Cells(0, 6).Value = 12.5
+        For r = 0 To productNos.Length - 1
+            s.Cells(r, 0).Value = True
+            s.Cells(r, 3).Value = "Widget " & productNos(r)
+            s.Cells(r, 4).Value = productNos(r)
+            s.Cells(r, 5).Value = "Widget Works"
+            s.Cells(r, 6).Value = 12.5
+        Next
         Return main
     End Function
 
-    ' B7 on a typed row: the .shai a later job opens.
-    Private Shared Function SavedShai(productNo As String, shai As String) As A_BasicInfo
-        Dim main = MainWithRow(productNo)
+    ' B7 on typed rows: the .shai a later job opens.
+    Private Shared Function SavedShai(shai As String, ParamArray productNos() As String) As A_BasicInfo
+        Dim main = MainWithRow(productNos)
         Using d As New Dialogs(DialogResult.OK, shai, DialogResult.OK)
             Click(main, "btn_save")
             Assert.Contains(Msg("AI00002"), d.Messages)
@@ -94,7 +96,7 @@ Public Class MainScreenFileTests
     <Fact>
     Public Sub B7_SaveWritesTickedRowsIntoAShai()
         Dim shai = Path.Combine(WorkFolder("b7"), "saved.shai")
-        Dim main = SavedShai("P-700", shai)
+        Dim main = SavedShai(shai, "P-700")
 
         Dim xml = Assert.Single(XmlsIn(shai))
         Assert.Contains("identifier=""P-700""", xml)
@@ -102,11 +104,12 @@ Public Class MainScreenFileTests
         Assert.Equal("2", CStr(Sheet(main).Cells(0, 22).Value))
     End Sub
 
-    ' B2: a saved .shai opened on a new main screen fills the list and the header.
+    ' B2: a .shai saved from three rows, opened on a new main screen, fills the list in the order
+    ' the rows were saved, and the header.
     <Fact>
     Public Sub B2_OpenShaiFillsTheList()
         Dim shai = Path.Combine(WorkFolder("b2"), "saved.shai")
-        SavedShai("P-200", shai)
+        SavedShai(shai, "P-200", "P-201", "P-202")
 
         Dim main = ShownMainScreen()
         Using d As New Dialogs(DialogResult.Yes, shai, DialogResult.OK)
@@ -114,7 +117,7 @@ Public Class MainScreenFileTests
             Assert.Contains(Msg("AI00002"), d.Messages)
         End Using
         Dim s = Sheet(main)
-        Assert.Equal({"P-200"}, ProductNos(main))
+        Assert.Equal({"P-200", "P-201", "P-202"}, ProductNos(main).Take(3))
         Assert.Equal("Widget P-200", CStr(s.Cells(0, 3).Value))
         Assert.Equal(12.5, CDbl(s.Cells(0, 6).Value))
         Assert.Equal("REF-P-200", Ctl(Of TextBox)(main, "txt_P_ReferenceNo").Text)
@@ -122,11 +125,13 @@ Public Class MainScreenFileTests
         Assert.True(File.Exists(CStr(s.Cells(0, 21).Value)))
     End Sub
 
-    ' B3: a declaration .xml is added after the rows already in the list.
+    ' B3: a declaration .xml, then a .shai of three, are added after the rows already in the list,
+    ' the package's rows in the order they were saved.
     <Fact>
-    Public Sub B3_AddXmlAppendsAfterTheFilledRows()
+    Public Sub B3_AddXmlAndShaiAppendAfterTheFilledRows()
         Dim folder = WorkFolder("b3")
-        Dim saver = SavedShai("P-301", Path.Combine(folder, "saved.shai"))
+        Dim shai = Path.Combine(folder, "saved.shai")
+        Dim saver = SavedShai(shai, "P-301", "P-302", "P-303")
         Dim xml = Path.Combine(folder, "P-301.xml")
         File.Copy(CStr(Sheet(saver).Cells(0, 21).Value), xml)
 
@@ -138,6 +143,12 @@ Public Class MainScreenFileTests
         Assert.Equal({"P-300", "P-301"}, ProductNos(main).Take(2))
         Assert.Equal("Widget P-301", CStr(Sheet(main).Cells(1, 3).Value))
         Assert.True(File.Exists(CStr(Sheet(main).Cells(1, 21).Value)))
+
+        Using d As New Dialogs(shai, DialogResult.OK)
+            Click(main, "mem_AddNewScheme")
+            Assert.Contains(Msg("AI00002"), d.Messages)
+        End Using
+        Assert.Equal({"P-300", "P-301", "P-301", "P-302", "P-303"}, ProductNos(main).Take(5))
     End Sub
 
     ' B4: an AIS file is converted into a declaration row with its publisher info.
@@ -194,7 +205,7 @@ Public Class MainScreenFileTests
     <Fact>
     Public Sub B6_ReuseShaiForTheTickedRow()
         Dim shai = Path.Combine(WorkFolder("b6"), "saved.shai")
-        SavedShai("P-601", shai)
+        SavedShai(shai, "P-601")
 
         Dim main = MainWithRow("P-600")
         Dim s = Sheet(main)

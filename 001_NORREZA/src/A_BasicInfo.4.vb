@@ -590,7 +590,7 @@ Partial Public Class A_BasicInfo
                 Dim strTempFileName As String
                 'NORREZA21A-091 add end
 
-                For Each strFile As String In Directory.GetFiles(strExtractFolder)
+                For Each strFile As String In Directory.GetFiles(strExtractFolder).OrderBy(Function(f) f)
                     ' The first pass only validates. Every file must read, pass the schema
                     ' check when it applies, and not be rejected by funcVerChk before anything
                     ' on the sheet is cleared. One bad file stops the whole package from
@@ -614,7 +614,7 @@ Partial Public Class A_BasicInfo
                     End If
                 Next
 
-                For Each strFile As String In Directory.GetFiles(strExtractFolder)
+                For Each strFile As String In Directory.GetFiles(strExtractFolder).OrderBy(Function(f) f)
                     ' The second pass reads all sections of each file again and fills the
                     ' sheet.
                     If Not funcblnGetBaseInfo(strFile, struBaseInfo, cstrError) Then

@@ -183,7 +183,7 @@ Partial Public Class A_BasicInfo
                 ' The first pass only validates every extracted file. Nothing reaches the grid
                 ' until all of them pass, so one bad file keeps all of the package's products out
                 ' of the grid.
-                For Each strXml As String In System.IO.Directory.GetFiles(strFolderWork)
+                For Each strXml As String In System.IO.Directory.GetFiles(strFolderWork).OrderBy(Function(f) f)
                     If Not CommonXMLFileNORREZA.funcblnGetProductInfo(strXml, drProduct, strErrorId) Then
                         Common.CommonUtils.P_FuncMsgDisp(strErrorId)
                         Exit Sub
@@ -214,7 +214,7 @@ Partial Public Class A_BasicInfo
                     subAddBasicSpreadRow(intAddRowCount)
                 End If
 
-                For Each strXml As String In System.IO.Directory.GetFiles(strFolderWork)
+                For Each strXml As String In System.IO.Directory.GetFiles(strFolderWork).OrderBy(Function(f) f)
 
                     If Not CommonXMLFileNORREZA.funcblnGetBaseInfo(strXml, struBase, strErrorId) Then
                         Common.CommonUtils.P_FuncMsgDisp(strErrorId)

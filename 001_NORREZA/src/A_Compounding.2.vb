@@ -151,7 +151,7 @@ Partial Public Class A_Compounding
             ' removed.
             If Not String.IsNullOrEmpty(strXmlFile) Then
 
-                strFilesNames = Directory.GetFiles(strXmlFile)
+                strFilesNames = Directory.GetFiles(strXmlFile).OrderBy(Function(f) f).ToArray()
                 ' The active grid row is used as the index into CompoundingDataTable, so grid
                 ' order and table order must match.
                 Dim intRowIndex = CompoundSpread_Sheet.ActiveRowIndex
@@ -251,7 +251,7 @@ Partial Public Class A_Compounding
                 Exit Sub
             End If
 
-            strFilesNames = Directory.GetFiles(strXmlFile)
+            strFilesNames = Directory.GetFiles(strXmlFile).OrderBy(Function(f) f).ToArray()
             Dim rowIndex As Integer = 0
             Dim strFilePath As String = String.Empty
             ' rowIndex runs in step with this For Each, so it must be advanced once at the end of

@@ -666,7 +666,7 @@ Partial Public Class A_Compounding
 
                 Dim strExtension As String = String.Empty
                 ''文件名
-                strFilesNames = Directory.GetFiles(strFolderPath)
+                strFilesNames = Directory.GetFiles(strFolderPath).OrderBy(Function(f) f).ToArray()
                 For Each strFilePathOther As String In strFilesNames
                     strExtension = Path.GetFileName(strFilePathOther)
                     '拡張子がIECかどうかを判定する
