@@ -200,7 +200,34 @@ Public Class IngredientTests
         Assert.Equal({"1(a)", "6(a)", "PFOS-1"}, {saved(0).ELV_Inapplicability, saved(0).RoHS_Inapplicability, saved(1).LR05_Inapplicability})
     End Sub
 
-    ' I6: btn_ErrChk lists what is missing in A_ContentsError; a complete composition passes.
+    ' I5 rule: "no exemption" and "below threshold" in the ELV and RoHS dialogs set use codes 0001
+    ' and 0002, which are saved and shown again when the screen is opened anew.
+    <Fact>
+    Public Sub NoExemptionAndBelowThresholdSetTheirUseCodes()
+        Dim main = LoadMainScreen()
+        Dim xml = Declaration(WorkFolder("i5n"), "0.1", "7439-92-1")
+        Dim ing = OpenIngredient(main, xml)
+        Dim choose = Function(radio As String) New Action(Of Form)(Sub(f)
+                                                                       Click(f, radio)
+                                                                       Click(f, "btn_Selection")
+                                                                   End Sub)
+        DoubleClick(ing, 0, 21, choose("rad_SelectionCondition2"))
+        DoubleClick(ing, 0, 23, choose("rad_SelectionCondition3"))
+        Assert.Equal({"0001", "0002"}, {Rows(ing)(0).EVL用途コード, Rows(ing)(0).RoHS用途コード})
+        BackToMain(ing)
+        Dim saved = SavedParts(xml)
+        Assert.Equal({"0001", "0002"}, {saved(0).EVL用途コード, saved(0).RoHS用途コード})
+
+        ing = OpenIngredient(main, xml)
+        Assert.Equal({"No exemption", "Below threshold"}, {Grid(ing).Cells(0, 21).Text, Grid(ing).Cells(0, 23).Text})
+        DoubleClick(ing, 0, 21, choose("rad_SelectionCondition3"))
+        DoubleClick(ing, 0, 23, choose("rad_SelectionCondition2"))
+        Assert.Equal({"0002", "0001"}, {Rows(ing)(0).EVL用途コード, Rows(ing)(0).RoHS用途コード})
+        BackToMain(ing)
+    End Sub
+
+    ' I6: btn_ErrChk lists what is missing in A_ContentsError; a complete composition of a material
+    ' picked from the list passes.
     <Fact>
     Public Sub I6_ErrorCheckListsMissingExemptions()
         Dim main = LoadMainScreen()
@@ -216,6 +243,13 @@ Public Class IngredientTests
 
         DoubleClick(ing, 0, 21, PickFromList("ListView1", "1(a)"))
         DoubleClick(ing, 0, 23, PickFromList("ListView1", "6(a)"))
+        HeaderClick(ing, 0, 4, 4, New Action(Of Form)(
+            Sub(f)
+                Ctl(Of ListBox)(f, "list_QualityMaterialUse").SelectedItem = "筐体"
+                Dim classes = Ctl(Of ListBox)(f, "list_QualityMaterial")
+                classes.SelectedItem = classes.Items.Cast(Of String)().First(Function(i) i.EndsWith("ポリカーボネート"))
+                Click(f, "btn_Selection")
+            End Sub))
         Using d As New Dialogs()
             Click(ing, "btn_ErrChk")
             Assert.Equal({Msg("AI00003")}, d.Messages)
@@ -223,8 +257,8 @@ Public Class IngredientTests
         BackToMain(ing)
     End Sub
 
-    ' I7: btn_Decision confirms a composition without errors (decision time, state 1, saved) and,
-    ' clicked again, releases it.
+    ' I7: btn_Decision asks to confirm a composition without errors and confirms it (decision time,
+    ' state 1, saved) and, clicked again, releases it.
     <Fact>
     Public Sub I7_ConfirmAndRelease()
         Dim main = LoadMainScreen()
@@ -235,7 +269,7 @@ Public Class IngredientTests
 
         Using d As New Dialogs(DialogResult.OK, DialogResult.OK)
             Click(ing, "btn_Decision")
-            Assert.Equal({Msg("AW00010"), Msg("AW10017"), Msg("AI00006")}, d.Messages)
+            Assert.Equal({Msg("AW00010"), "確定します。よろしいですか？", Msg("AI00006")}, d.Messages)
         End Using
         Assert.NotEqual("", time.Text)
         Assert.Equal("1", ing.P_strInputState)

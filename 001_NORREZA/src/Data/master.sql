@@ -174,10 +174,10 @@ VALUES ('7440-31-5', '231-141-8', 'Tin', 'スズ', '锡', 'Other', 'その他', 
 -- DESCRIPTION は申告XMLの読込で用途を引くキー(Exemption@description)なので、全規制を通して一意にする
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY,
     FLAG_HG, FLAG_CD, FLAG_PB, FLAG_CR, FLAG_VEHICLE, FLAG_PARTS)
-VALUES ('LR03', '0001', 'No exemption (ELV)', '0', 'No exemption applies', '適用除外なし', '无豁免', '0', '2000-01-01', '9999-12-31', 'ELV-NONE', 'All', '1', '1', '1', '1', '1', '1');
+VALUES ('LR03', '0001', 'No exemption (ELV)', 'No exemption', 'No exemption applies', '適用除外なし', '无豁免', '0', '2000-01-01', '9999-12-31', 'ELV-NONE', 'All', '1', '1', '1', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY,
     FLAG_HG, FLAG_CD, FLAG_PB, FLAG_CR, FLAG_VEHICLE, FLAG_PARTS)
-VALUES ('LR03', '0002', 'Below threshold (ELV)', '00', 'Below the threshold', '閾値以下', '低于阈值', '0', '2000-01-01', '9999-12-31', 'ELV-BELOW', 'All', '1', '1', '1', '1', '1', '1');
+VALUES ('LR03', '0002', 'Below threshold (ELV)', 'Below threshold', 'Below the threshold', '閾値以下', '低于阈值', '0', '2000-01-01', '9999-12-31', 'ELV-BELOW', 'All', '1', '1', '1', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY, FLAG_PB, FLAG_VEHICLE, FLAG_PARTS)
 VALUES ('LR03', '0101', 'Lead as an alloying element in steel (ELV)', '1(a)', 'Lead as an alloying element in steel (up to 0.35 % lead by weight)', '鋼材の合金成分としての鉛(0.35wt%以下)', '钢中作为合金元素的铅(≤0.35%)', '1', '2000-01-01', '9999-12-31', 'ELV-1(a)', 'All', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY, FLAG_PB, FLAG_VEHICLE, FLAG_PARTS)
@@ -191,10 +191,10 @@ VALUES ('LR03', '0105', 'Cadmium in batteries for electric vehicles', '16', 'Cad
 
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY,
     FLAG_HG, FLAG_CD, FLAG_PB, FLAG_CR, FLAG_PBB, FLAG_PBDE, FLAG_1, FLAG_2, FLAG_3, FLAG_4)
-VALUES ('LR04', '0001', 'No exemption', '0', 'No exemption applies', '適用除外なし', '无豁免', '0', '2000-01-01', '9999-12-31', 'RoHS-NONE', 'All', '1', '1', '1', '1', '1', '1', '1', '1', '1', '1');
+VALUES ('LR04', '0001', 'No exemption', 'No exemption', 'No exemption applies', '適用除外なし', '无豁免', '0', '2000-01-01', '9999-12-31', 'RoHS-NONE', 'All', '1', '1', '1', '1', '1', '1', '1', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY,
     FLAG_HG, FLAG_CD, FLAG_PB, FLAG_CR, FLAG_PBB, FLAG_PBDE, FLAG_1, FLAG_2, FLAG_3, FLAG_4)
-VALUES ('LR04', '0002', 'Below threshold', '00', 'Below the threshold', '閾値以下', '低于阈值', '0', '2000-01-01', '9999-12-31', 'RoHS-BELOW', 'All', '1', '1', '1', '1', '1', '1', '1', '1', '1', '1');
+VALUES ('LR04', '0002', 'Below threshold', 'Below threshold', 'Below the threshold', '閾値以下', '低于阈值', '0', '2000-01-01', '9999-12-31', 'RoHS-BELOW', 'All', '1', '1', '1', '1', '1', '1', '1', '1', '1', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY, FLAG_HG)
 VALUES ('LR04', '0201', 'Mercury in single capped fluorescent lamps', '1(a)', 'Mercury in single capped (compact) fluorescent lamps', '片口金蛍光ランプ中の水銀', '单端荧光灯中的汞', '1', '2000-01-01', '2011-12-31', 'RoHS-1(a)', 'All', '1');
 INSERT INTO M_USE_LIST (REGULATION_ID, USE_ID, DESCRIPTION, DISPLAY_STRING, USE_NAME_E, USE_NAME_J, USE_NAME_C, APP_TYPE, EFFECTIVE_DATE, TERM_DATE, JAMP_DESCRIPTION, CATEGORY, FLAG_PB)
@@ -247,8 +247,10 @@ INSERT INTO M_MATERIAL_LIST VALUES ('M05', 'C07', 'Glass', 'ガラス', '玻璃'
 INSERT INTO M_CONV_MATERIAL VALUES ('M01', 'C01', 'A01', 'K01');
 INSERT INTO M_CONV_MATERIAL VALUES ('M01', 'C02', 'A01', 'K02');
 INSERT INTO M_CONV_MATERIAL VALUES ('M02', 'C03', 'A02', 'K03');
+INSERT INTO M_CONV_MATERIAL VALUES ('M02', 'C04', 'A02', 'K04');
 INSERT INTO M_CONV_MATERIAL VALUES ('M03', 'C05', 'A03', 'K05');
 INSERT INTO M_CONV_MATERIAL VALUES ('M04', 'C06', 'A04', 'K06');
+INSERT INTO M_CONV_MATERIAL VALUES ('M05', 'C07', 'A05', 'K07');
 INSERT INTO M_CONV_CAS VALUES ('7439-92-1', '7439-92-1');
 INSERT INTO M_CONV_CAS VALUES ('18540-29-9', '18540-29-9');
 
