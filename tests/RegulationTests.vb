@@ -111,11 +111,65 @@ Public Class RegulationTests
         BackToMain(reg)
     End Sub
 
-    ' R3: confirming saves the verdicts to the XML and locks the sheet; releasing unlocks it.
+    ' Picks the use code with the given ID in A_UseCodeRegulation, opened by a double-click on
+    ' column 12 of the row of the given report ID.
+    Private Shared Sub PickUseCode(reg As A_Regulation, reportId As String, useId As String)
+        Using d As New Dialogs(New Action(Of Form)(
+            Sub(f)
+                Dim codes = Ctl(Of DataGridView)(f, "dataGridView")
+                codes.ClearSelection()
+                codes.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(5).Value) = useId).Selected = True
+                Click(f, "btn_Selection")
+            End Sub))
+            ClickCell(Spread(reg), Array.IndexOf(Column(reg, 3), reportId), 12, clicks:=2)
+            Assert.Empty(d.Messages)
+        End Using
+    End Sub
+
+    ' R2 rule: each row is judged on its own. A use code its area does not allow (here from a
+    ' file) gives AE00250; a value without a unit and a unit without a value each get the message
+    ' that describes them.
+    <Fact>
+    Public Sub ErrorCheckNamesInvalidUseCodeValueWithoutUnitAndUnitWithoutValue()
+        Dim main = LoadMainScreen()
+        Dim regulations As New CommonDataSet.RegulationDataTableDataTable
+        Dim invalid = regulations.NewRegulationDataTableRow()
+        invalid.規制エリアID = "EU" : invalid.規制新スキーム報告ID = "10001" : invalid.IEC報告ID = "EU-0001" : invalid.規制CAS番号 = "SG001"
+        invalid.規制含有判定 = "Y" : invalid.規制含有率 = "100"
+        invalid.規制用途コード = "RoHS-6(a)" : invalid.規制種別ID = "LR04" : invalid.用途コードID = "0202"   ' lead in steel, on cadmium
+        regulations.Rows.Add(invalid)
+        MainSheet().Cells(0, 21).Value = Declaration(WorkFolder("regulation-r2"), regulations)
+        MainSheet().Cells(0, 23).Value = "2"
+        Dim reg = OpenRegulation(main, 2)
+        Dim rowOf = Function(report As String) Array.IndexOf(Column(reg, 3), report)
+        TypeInCell(Spread(reg), rowOf("EU-0002"), 10, "40")
+        PickInCombo(Spread(reg), rowOf("EU-0003"), 11, "mg")
+
+        Using New Dialogs()
+            Click(reg, "btn_ErrChk")
+        End Using
+        Dim window = CType(Member(reg, "aContentsError"), A_ContentsError)
+        Dim errors = CType(Member(window, "errorDataTable"), CommonDataSet.ErrorDataTableDataTable).Select(Function(e) e.行番号 & ":" & e.エラー内容).ToList()
+        window.Close()
+        Assert.Contains($"{rowOf("EU-0001") + 1}:{Msg("AE00250")}", errors)
+        Assert.Contains($"{rowOf("EU-0002") + 1}:単位を選択してください。", errors)
+        Assert.Contains($"{rowOf("EU-0003") + 1}:値を入力してください。単位だけを選択することはできません。", errors)
+        BackToMain(reg)
+    End Sub
+
+    ' R3: confirming saves the verdicts to the XML and locks the sheet; releasing unlocks it. With
+    ' two areas regulating the same substances, each row's use code is judged in its own area.
     <Fact>
     Public Sub R3_ConfirmSavesAndLocksReleaseUnlocks()
-        Dim reg = OpenRegulation(LoadMainScreen(), 1)
+        Dim reg = OpenRegulation(LoadMainScreen(), 2, 3)
         AllN(reg)
+        For Each found In {"EU-0002|1000|0203", "CN-0002|100|0204"}     ' lead: RoHS 7(a), an EU use only; cadmium: RoHS 8(b)
+            Dim report = found.Split("|"c)
+            Dim row = Array.IndexOf(Column(reg, 3), report(0))
+            Judge(reg, row, "Y")
+            TypeInCell(Spread(reg), row, 9, report(1))
+            PickUseCode(reg, report(0), report(2))
+        Next
 
         Using d As New Dialogs(DialogResult.OK, DialogResult.OK)
             Click(reg, "btn_Decision")
@@ -123,7 +177,9 @@ Public Class RegulationTests
         End Using
         Assert.NotEmpty(Ctl(Of TextBox)(reg, "txt_DecisionTime").Text)
         Assert.True(Grid(reg).Columns(8).Locked)
-        Assert.Equal(Grid(reg).RowCount, Saved(reg).AsEnumerable().Count(Function(r) r.規制含有判定 = "N"))
+        Dim savedRows = Saved(reg)
+        Assert.Equal(5, savedRows.AsEnumerable().Count(Function(r) r.規制含有判定 = "N"))
+        Assert.Equal({"CN-0002:0204", "EU-0002:0203"}, savedRows.AsEnumerable().Where(Function(r) r.規制含有判定 = "Y").Select(Function(r) r.IEC報告ID & ":" & r.用途コードID).OrderBy(Function(r) r).ToArray())
 
         Using d As New Dialogs(DialogResult.OK)
             Click(reg, "btn_Decision")
@@ -165,8 +221,9 @@ Public Class RegulationTests
         BackToMain(reg)
     End Sub
 
-    ' A declaration written through the program's writer: 10 g of solder holding 5 % lead.
-    Private Shared Function Declaration(folder As String) As String
+    ' A declaration written through the program's writer: 10 g of solder holding 5 % lead, and the
+    ' given regulation rows.
+    Private Shared Function Declaration(folder As String, Optional regulations As CommonDataSet.RegulationDataTableDataTable = Nothing) As String
         Dim file = Path.Combine(folder, "P-001.xml")
         Dim product = New CommonDataSet.ProductDataTableDataTable().NewProductDataTableRow()
         product.製品名 = "Product A" : product.製品品番 = "P-001" : product.質量 = "10" : product.質量単位 = "g"
@@ -184,7 +241,7 @@ Public Class RegulationTests
         Dim err As String = String.Empty
         Assert.True(CommonXMLFileNORREZA.funcblnWriteXml(file, base, New CommonXMLFileNORREZA.struClientInfo,
                                                          New CommonXMLFileNORREZA.struConfirmerInfo, New CommonXMLFileNORREZA.struPublisherInfo,
-                                                         product, parts, Nothing, err), err)
+                                                         product, parts, regulations, err), err)
         Return file
     End Function
 

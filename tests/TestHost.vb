@@ -87,6 +87,15 @@ Public Module TestHost
         Next
     End Sub
 
+    ''' <summary>Types a text into a grid cell: a click on it, the first key starts the editor, Enter ends it.</summary>
+    Public Sub TypeInCell(grid As FarPoint.Win.Spread.FpSpread, row As Integer, column As Integer, text As String)
+        ClickCell(grid, row, column)
+        Invoke(grid, "OnKeyPress", New KeyPressEventArgs(text(0)))
+        Dim editor = grid.Controls.OfType(Of TextBox)().Single()
+        editor.Text = text
+        Invoke(editor, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
     ''' <summary>Picks an entry of a combo cell in the list a click on the cell opens.</summary>
     Public Sub PickInCombo(grid As FarPoint.Win.Spread.FpSpread, row As Integer, column As Integer, entry As String)
         ClickCell(grid, row, column)

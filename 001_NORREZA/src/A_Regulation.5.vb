@@ -314,7 +314,6 @@ Partial Public Class A_Regulation
         Dim strAREAID As String = String.Empty                      'エリアID
         Dim strREGULATIONID As String = String.Empty                'REGULATIONID
         Dim strUSEID As String = String.Empty                       '用途コードID
-        Dim strREGULATION As String = String.Empty                  'REGULATION
         Dim strNS As String = String.Empty                          'ALL？
 
         Dim bolErrorFlg As Boolean = False '使用条件エラーフラグ
@@ -400,8 +399,8 @@ Partial Public Class A_Regulation
                             End If
                         End If
                     End If
-                    ' Column 10 and unit column 11 must be filled together. A value without a unit
-                    ' gives AE00066 here, and a unit without a value gives AE00079 below.
+                    ' Column 10 and unit column 11 must be filled together. A unit without a value
+                    ' gives AE00066 here, and a value without a unit gives AE00079 below.
                     If Not P_FuncNullChk(funcStrConverToString(regulationFpSpread_Sheet.Cells(i, 10).Value)) Then
                         If P_FuncNullChk(funcStrConverToString(Me.regulationFpSpread_Sheet.Cells(i, 11).Value)) Then
                             P_SubSetMsg("AE00066", strFormName, (i + 1).ToString, Me.regulationFpSpread_Sheet.ColumnHeader.Cells(0, 10).Text, errorDataTable)
@@ -453,18 +452,10 @@ Partial Public Class A_Regulation
                             strUSEID = strUSEIDArray(index)
                             strREGULATIONID = strREGULATIONSHUBETUIDArray(index)
                             strAREAID = String.Empty
-                            '判定項目を取得する
-                            strREGULATION = funcStrConverToString(regulationFpSpread_Sheet.Cells(i, 0).Value)
-
-                            Dim tmpAreaRegulationRow() As CommonDataSet.RegulationDataTableRow
-                            ' The first table row with this CAS number supplies the area ID.
-                            ' Indexing (0) relies on at least one row matching the text in column
-                            ' 0.
-                            tmpAreaRegulationRow = DirectCast(DetailDataSet.RegulationDataTable.Select("規制CAS番号 = '" & strREGULATION & "'"), CommonDataSet.RegulationDataTableRow())
-
+                            ' The row being checked supplies its own area ID.
                             '対象範囲IDを取得する
                             strAREAID = String.Empty
-                            strAREAID = tmpAreaRegulationRow(0).規制エリアID
+                            strAREAID = currentRegulationRow.規制エリアID
 
                             strNS = String.Empty
                             strNS = funcStrConverToString(regulationFpSpread_Sheet.Cells(i, 16).Value)
