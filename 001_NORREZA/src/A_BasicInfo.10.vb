@@ -130,7 +130,7 @@ Partial Public Class A_BasicInfo
         End If
         If fnc.P_FuncTrussNumChk(txt_ClientComment_L.Text, 2048) = False Then
             ' 入力された [文字列] は、[項目名] の仕様に反しています。仕様を満たした値を入力してください。
-            fnc.P_SubSetMsg("AE00128", strFormName, "-", lbl_ClientComment.Text & strlblLocal, dtError)
+            fnc.P_SubSetMsg("AE00128", strCFormName, "-", lbl_ClientComment.Text & strlblLocal, dtError)
             fnc.P_SubSetErrorColor(txt_ClientComment_L)
         End If
         If blnAreaChkFlg = True Then
