@@ -247,17 +247,21 @@ Public Class MainScreenTests
         Dim main = LoadMainScreen()
         Dim sheet = Ctl(Of SheetView)(main, "BasicSpread_Sheet")
         Dim areaChk = CType(Member(main, "dtbAreaChk"), DataTable)
-        sheet.Cells(0, 4).Value = "P-1"
-        sheet.Cells(0, 19).Value = "EU"
-        sheet.Cells(0, 24).Value = "1"
+        ' Row 0 was decided on the newest relation master and stays decided; row 1 was not.
+        For Each row In {0, 1}
+            sheet.Cells(row, 4).Value = "P-" & row
+            sheet.Cells(row, 19).Value = "EU"
+            sheet.Cells(row, 24).Value = "1"
+        Next
+        sheet.Cells(0, 20).Value = "1.00 (1.00/" & CommonUtils.P_MIECRelationMaxVersion & ")"
 
         Using d As New Dialogs(DialogResult.OK)
             Click(main, "chk_P_Eria_1")
             Assert.Equal({Msg("AW10042")}, d.Messages)
         End Using
         Assert.Equal("IEC62474", CStr(areaChk.Rows(0)(0)))
-        Assert.Equal("2", CStr(sheet.Cells(0, 24).Value))
-        Assert.Equal(CStr(Member(main, "strTempSave")), CStr(sheet.Cells(0, 16).Value))
+        Assert.Equal({"1", "2"}, {CStr(sheet.Cells(0, 24).Value), CStr(sheet.Cells(1, 24).Value)})
+        Assert.Equal(CStr(Member(main, "strTempSave")), CStr(sheet.Cells(1, 16).Value))
         Click(main, "chk_P_Eria_1")
         Assert.Equal("", CStr(areaChk.Rows(0)(0)))
 

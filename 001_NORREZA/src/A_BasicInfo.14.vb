@@ -263,9 +263,8 @@ Partial Public Class A_BasicInfo
                 Dim strVersions() As String = P_getSubStanceAndIECReleationVersion(CType(BasicSpread_Sheet.Cells(i, 20).Value, String))
                 ''マスタが最新バージョンの場合
                 If Not String.IsNullOrEmpty(strVersions(1)) AndAlso strVersions(1).Equals(P_MIECRelationMaxVersion) Then
-                    ' This leaves the whole method, not just this row. Rows already switched to
-                    ' temporary save stay switched, and later rows are not checked.
-                    Return
+                    ' This skips only this row, and later rows are still checked.
+                    Continue For
                 Else
                     If isShowMag Then
                         ' The confirmation is asked once, on the first row that needs changing,
