@@ -302,6 +302,7 @@ Partial Public Class A_BasicInfo
     End Sub
     '新規作成_保存
     Private Sub subMemNewSPreservationClick(sender As Object, e As EventArgs) Handles btn_save.Click
+        Dim strTempFolder As String = String.Empty
         Try
             Common.CommonLog.Loggers.Out.Info("subMemNewSPreservationClick(Object, EventArgs) start")
             Common.CommonUtils.P_SubDisable(Me)
@@ -378,7 +379,7 @@ Partial Public Class A_BasicInfo
                 strTempFileNm = Common.CommonUtils.P_StrTempFileNm(txt_P_ReferenceNo.Text, strNowTime)
             End If
 
-            Dim strTempFolder = Path.Combine(Common.ComCConstNORREZA.P_strTempPath, strTempFileNm)
+            strTempFolder = Path.Combine(Common.ComCConstNORREZA.P_strTempPath, strTempFileNm)
             comFileIo.funcBoolCreateFolder(strTempFolder)
             ' The folder is emptied right after it is created, so files left from an earlier save
             ' under the same name do not end up in the archive.
@@ -520,6 +521,10 @@ Partial Public Class A_BasicInfo
             Common.CommonUtils.errorContent = ex
             Common.CommonUtils.P_FuncMsgDisp("AE00198", 0, "")
         Finally
+            '一時的フォルダーとその下の情報を削除
+            If Not String.IsNullOrEmpty(strTempFolder) AndAlso Directory.Exists(strTempFolder) Then
+                comFileIo.funcBoolRemoveAll(strTempFolder, True)
+            End If
             Common.CommonUtils.P_SubEnable(Me)
             Common.CommonLog.Loggers.Out.Info("subMemNewSPreservationClick(Object, EventArgs) end")
         End Try
