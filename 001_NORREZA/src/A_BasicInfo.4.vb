@@ -670,7 +670,7 @@ Partial Public Class A_BasicInfo
 
                     'コピー
                     'NORREZA21A-091 add start
-                    strExcelProductNm = BasicSpread_Sheet.Cells(0, c_intCol_ProductNm_4).Value
+                    strExcelProductNm = BasicSpread_Sheet.Cells(intRowCount - 1, c_intCol_ProductNm_4).Value
 
                     'Temp のファイル名はExcel Rowの４Col(製品名XMLから読む) +Excel Row数　重ねることを避ける
                     strTempFileName = CommonUtils.P_StrRealTempFileNm(CommonUtils.P_StrProductAfterNm(strExcelProductNm), intRowCount)
