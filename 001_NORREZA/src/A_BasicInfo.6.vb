@@ -697,7 +697,7 @@ Partial Public Class A_BasicInfo
                 subSetProductFromXML(drProduct, i, False)
 
                 'BasicSpreadの製品番号をtemp名称の前半部に使用
-                Dim strHinban As String = BasicSpread_Sheet.Cells(0, 4).Value
+                Dim strHinban As String = BasicSpread_Sheet.Cells(i, 4).Value
                 Dim strTempFileName As String = CommonUtils.P_StrTempFilesNm(CommonUtils.P_StrProductAfterNm(strHinban), strDate, i)
                 ' The extracted file is copied into the temp folder, and column 21 then points at
                 ' the copy. This is required because the work folder is removed after the loop.
