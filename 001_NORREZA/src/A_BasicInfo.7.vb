@@ -553,6 +553,7 @@ Partial Public Class A_BasicInfo
 
                         ' Only non-empty cells in columns 6 and 7 reach the confirmation; every
                         ' other cell goes straight to Continue.
+                        Dim blnKeepFlg As Boolean = False
                         For row As Integer = sel.Row To (sel.Row + sel.RowCount - 1)
                             For col As Integer = sel.Column To (sel.Column + sel.ColumnCount - 1)
                                 '変更前の内容を保持（登録するか確認するため）
@@ -564,8 +565,8 @@ Partial Public Class A_BasicInfo
                                     Continue For
                                 End If
 
-                                Dim sForNewName As String = BasicSpread_Sheet.Cells(intRowNo, 23).Value
-                                Dim sForNewKana As String = BasicSpread_Sheet.Cells(intRowNo, 24).Value
+                                Dim sForNewName As String = BasicSpread_Sheet.Cells(row, 23).Value
+                                Dim sForNewKana As String = BasicSpread_Sheet.Cells(row, 24).Value
                                 ' The prompt appears only when flag column 23 or 24 holds the
                                 ' string "1". Any other value, including empty, skips it.
                                 If "1".Equals(sForNewName) OrElse "1".Equals(sForNewKana) Then
@@ -574,6 +575,7 @@ Partial Public Class A_BasicInfo
 
                                     If rtn = DialogResult.OK Then
                                         '変更前の内容を保持する
+                                        blnKeepFlg = True
                                         Exit For
                                     Else
                                         '何もしない
@@ -581,11 +583,12 @@ Partial Public Class A_BasicInfo
                                 End If
 
                             Next
+                            If blnKeepFlg Then Exit For
                         Next
 
                         ' With the last argument True, ClearRange removes data only and keeps cell
                         ' formatting.
-                        BasicSpread_Sheet.ClearRange(sel.Row, sel.Column, sel.RowCount, sel.ColumnCount, True)
+                        If Not blnKeepFlg Then BasicSpread_Sheet.ClearRange(sel.Row, sel.Column, sel.RowCount, sel.ColumnCount, True)
                     End If
 
 
@@ -596,9 +599,9 @@ Partial Public Class A_BasicInfo
                 BasicSpread_Sheet.ClearRange(BasicSpread_Sheet.ActiveRowIndex, BasicSpread_Sheet.ActiveColumnIndex, 1, 1, True)
             End If
 
-            ' Only the Delete branch marks the key as handled, so the sheet does not repeat the
-            ' clear. The Ctrl+V and Ctrl+F branches leave Handled False, and the sheet's own key
-            ' handling still runs after them.
+            ' The Delete branch marks the key as handled, so the sheet does not repeat the
+            ' clear. The Ctrl+V branch marks it only when the old content is kept; otherwise, and
+            ' after Ctrl+F, the sheet's own key handling still runs.
             e.Handled = True
 
         ElseIf e.Control AndAlso e.KeyCode = Keys.V Then
@@ -624,7 +627,7 @@ Partial Public Class A_BasicInfo
 
                 'tab,enterに置換
                 Dim Rows() As String = sClipText.Split(ControlChars.Cr)
-                Dim maxRow As Integer = Rows.Length - 1
+                Dim maxRow As Integer = If(Rows(Rows.Length - 1).Length = 0, Rows.Length - 1, Rows.Length)
 
                 For i As Integer = 0 To maxRow - 1
                     Dim Cols() As String = Rows(i).Split(ControlChars.Tab)
@@ -646,6 +649,7 @@ Partial Public Class A_BasicInfo
 
                                     If rtn = DialogResult.OK Then
                                         '変更前の内容を保持する
+                                        e.Handled = True
                                         Exit Sub
                                     Else
                                         '何もしない
@@ -668,6 +672,7 @@ Partial Public Class A_BasicInfo
 
                                     If rtn = DialogResult.OK Then
                                         '変更前の内容を保持する
+                                        e.Handled = True
                                         Exit Sub
                                     Else
                                         '何もしない
@@ -688,6 +693,7 @@ Partial Public Class A_BasicInfo
             Dim frm As A_SpreadSearch = New A_SpreadSearch(BasicSpread, "")
             ' ShowDialog blocks this handler until the search dialog closes.
             frm.ShowDialog()
+            frm.Dispose()
 
         End If
 
