@@ -372,6 +372,7 @@ Partial Public Class A_BasicInfo
     Private Function funcStrGetVer() As String
 
         Dim strRES As String
+        Dim aDR As SQLiteDataReader = Nothing
 
         Try
             Common.CommonLog.Loggers.Out().Info("funcGetVer() start")
@@ -382,8 +383,6 @@ Partial Public Class A_BasicInfo
             sqlite = New Common.SQLiteDBHelper(Common.CommonUtils.P_strDataPath & Common.CommonUtils.P_strDbName)
 
             sqlite.subOpenDB()
-
-            Dim aDR As SQLiteDataReader = Nothing
 
             ' C_VERGET_SQL has no placeholders, so an empty parameter array is passed.
             Dim aParam() As SQLiteParameter = {}
@@ -409,12 +408,12 @@ Partial Public Class A_BasicInfo
                 Common.CommonUtils.P_MIECRelationMaxVersion = aDR(5)
             End While
 
-            sqlite.subCloseDB()
-
         Catch ex As Exception
 
             Throw ex
         Finally
+            If aDR IsNot Nothing Then aDR.Close()
+            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             ' The log lines use the name funcGetVer, so search the logs for that text, not
             ' funcStrGetVer. If the call fails, the logged return value is whatever strRES held at
             ' that point.
@@ -460,18 +459,15 @@ Partial Public Class A_BasicInfo
             ' rows, both elements stay Nothing and the array is still returned.
             If aRows.Length = 1 Then
                 ' Element 0 is read from VER_M_IEC_RELATION, whatever the remarks above say.
-                strReturn(0) = CStr(aRows(0).Item("VER_M_IEC_RELATION"))
+                strReturn(0) = Convert.ToString(aRows(0).Item("VER_M_IEC_RELATION"))
                 ' An empty IEC relation version falls back to "0.00.00". For example, a row with
                 ' VER_M_IEC_RELATION = "" returns "0.00.00" in element 0.
                 If String.IsNullOrEmpty(strReturn(0)) Then
                     strReturn(0) = "0.00.00"
                 End If
                 ' The substance version gets no fallback, so an empty value is returned as it is.
-                strReturn(1) = CStr(aRows(0).Item("VER_M_SUBSTANCE"))
+                strReturn(1) = Convert.ToString(aRows(0).Item("VER_M_SUBSTANCE"))
             End If
-
-            'データベースを閉じる
-            sqlite.subCloseDB()
 
             ' The Finally block runs and logs the end line before this value is returned.
             Return strReturn
@@ -480,6 +476,8 @@ Partial Public Class A_BasicInfo
 
             Throw ex
         Finally
+            'データベースを閉じる
+            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             Common.CommonLog.Loggers.Out().Info("funcStrGetotherVer() end")
         End Try
 
