@@ -136,6 +136,7 @@ Partial Public Class A_BasicInfo
         ' Fills the paired P and C area checkboxes from M_AREA with the area names in the current
         ' language.
         CommonLog.Loggers.Out().Info("subGetIra(Boolean) start")
+        Dim blnDbOpened As Boolean = False
 
         Try
             ' Only a True flag reads M_AREA. With False the rows from the last True call are
@@ -146,6 +147,7 @@ Partial Public Class A_BasicInfo
                 ' already end with one.
                 sqlite = New SQLiteDBHelper(CommonUtils.P_strDataPath & CommonUtils.P_strDbName)
                 sqlite.subOpenDB()
+                blnDbOpened = True
                 dtbAreaDB = New DataTable
                 sqlite.subExecuteDataTable(C_IRAGET_SQL, Nothing, dtbAreaDB)
                 ' DataTable.Copy copies both schema and rows, so blanking AREA_ID (column 0) here
@@ -274,13 +276,13 @@ Partial Public Class A_BasicInfo
                 End If
             Next
 
-            ' The database is opened only on the True path, so it is closed only then.
-            If blnDbSelectFlg Then
-                sqlite.subCloseDB()
-            End If
         Catch ex As Exception
             Throw ex
         Finally
+            ' The database is opened only on the True path, so it is closed only then.
+            If blnDbOpened Then
+                sqlite.subCloseDB()
+            End If
             ' Logs the end even when the method throws.
             CommonLog.Loggers.Out().Info("subGetIra(Boolean) end")
         End Try
