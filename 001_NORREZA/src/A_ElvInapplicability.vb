@@ -3,6 +3,7 @@ Imports Common.CommonLog
 Imports Common.CommonUtils
 Imports Common.CommonDataSet
 Imports System.Data.SQLite
+Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Dialog for choosing an ELV exemption for an ingredient. The result goes back to the owner
@@ -344,6 +345,7 @@ Public Class A_ElvInapplicability
             ' radios instead.
             For j As Integer = 0 To dtbPara.Rows.Count - 1 Step 1
                 Dim lst = New ListViewItem
+                lst.Tag = j
                 If C_NOEXEMPTION_CD.Equals(dtbPara.Rows(j)(C_USE_ID)) Then
                     Continue For
                 ElseIf C_BELOWTHRESHOLD_CD.Equals(dtbPara.Rows(j)(C_USE_ID)) Then
@@ -367,20 +369,20 @@ Public Class A_ElvInapplicability
             ElseIf intSearchCondition = C_SEARCHCONDITION2 Then
             Else
                 ' In list mode the first item is selected by default. A preselected ordinary code
-                ' then moves the selection to its row. MultiSelect is off, so selecting k
+                ' then moves the selection to its item. MultiSelect is off, so selecting it
                 ' deselects item 0.
                 If ListView1.Items.Count > 0 Then
                     ListView1.Items.Item(0).Selected = True
                     ListView1.Focus()
                     ListView1.EnsureVisible(0)
                     If Not strSelectCode.Equals(String.Empty) Then
-                        For k As Integer = 0 To dtbPara.Rows.Count - 1
+                        For Each lstItem As ListViewItem In ListView1.Items
                             If Not strSelectCode.Equals(C_NOEXEMPTION_CD) AndAlso _
                                Not strSelectCode.Equals(C_BELOWTHRESHOLD_CD) AndAlso _
-                                 strSelectCode.Equals(dtbPara.Rows(k)(C_USE_ID).ToString) Then
-                                ListView1.Items.Item(k).Selected = True
+                                 strSelectCode.Equals(dtbPara.Rows(CInt(lstItem.Tag))(C_USE_ID).ToString) Then
+                                lstItem.Selected = True
                                 ListView1.Focus()
-                                ListView1.EnsureVisible(k)
+                                ListView1.EnsureVisible(lstItem.Index)
                                 Exit For
                             End If
                         Next
@@ -725,9 +727,8 @@ Public Class A_ElvInapplicability
         Try
             If ListView1.SelectedItems.Count > 0 Then
                 Dim i As Integer
-                ' The list index is used directly as a row index into dtbPara. This relies on the
-                ' same item-to-row order that the list-building loops keep.
-                i = ListView1.SelectedItems.Item(0).Index
+                ' The Tag of the selected item holds its row index in dtbPara.
+                i = CInt(ListView1.SelectedItems.Item(0).Tag)
                 '選択された場合、記号
                 If IsDBNull(dtbPara.Rows(i)(C_DISPLAY_STRING)) OrElse String.Empty.Equals(dtbPara.Rows(i)(C_DISPLAY_STRING)) Then
                     txt_S_Sig.Text = String.Empty
@@ -949,10 +950,9 @@ Public Class A_ElvInapplicability
                 End If
                 '選択される行数を取得する
                 Dim i As Integer
-                ' Row i of dtbPara is read for list item i. The two agree only while list items
-                ' and dtbPara rows are in the same order, with no row before i skipped as a 0001
-                ' or 0002 code.
-                i = ListView1.SelectedItems.Item(0).Index
+                ' Row i of dtbPara is the row recorded in the Tag of the selected list item when
+                ' the list was built, so skipped 0001 or 0002 rows do not shift it.
+                i = CInt(ListView1.SelectedItems.Item(0).Tag)
                 If i < 0 Then
                     P_FuncMsgDisp("AE00061", 0, "")
                     Exit Sub
@@ -1252,6 +1252,7 @@ Public Class A_ElvInapplicability
                     ' Single quotes are doubled so the text stays inside the quoted literal of the
                     ' DataTable filter expression.
                     strTxt = strTxt.Replace("'", "''")
+                    strTxt = Regex.Replace(strTxt, "[\[\]]", "[$0]")
                     ' A lone "%" or "*" would otherwise act as a wildcard and match every row.
                     ' Bracketing it makes it literal, e.g. "%" becomes LIKE '%[%]%'.
                     If "%".Equals(strTxt) OrElse "*".Equals(strTxt) Then
@@ -1315,6 +1316,7 @@ Public Class A_ElvInapplicability
                     End If
                     Dim strTxt As String = txt_SearchKey.Text
                     strTxt = strTxt.Replace("'", "''")
+                    strTxt = Regex.Replace(strTxt, "[\[\]]", "[$0]")
                     ' Same wildcard handling as the in-period branch; see the comments there.
                     If "%".Equals(strTxt) OrElse "*".Equals(strTxt) Then
                         rows = dtbPara.Select("LANGUAGEFLAG LIKE '%[" & strTxt & "]%'", C_DISPLAY_STRING)
@@ -1336,6 +1338,7 @@ Public Class A_ElvInapplicability
             ' as empty text.
             For j As Integer = 0 To dtbPara.Rows.Count - 1 Step 1
                 Dim lst As New ListViewItem
+                lst.Tag = j
                 If C_NOEXEMPTION_CD.Equals(dtbPara.Rows(j)(C_USE_ID)) Then
                     Continue For
                 ElseIf C_BELOWTHRESHOLD_CD.Equals(dtbPara.Rows(j)(C_USE_ID)) Then
@@ -1395,6 +1398,7 @@ Public Class A_ElvInapplicability
             Throw ex
         Finally
             Loggers.Out.Info("subSelectRowTF(Integer) end")
+            RemoveHandler ListView1.SelectedIndexChanged, AddressOf subListView1SelectIndexChange
             AddHandler ListView1.SelectedIndexChanged, AddressOf subListView1SelectIndexChange
         End Try
     End Sub
