@@ -79,13 +79,13 @@ Partial Public Class A_IngredientInfo
     Private Sub subSetDetailTitle()
 
         Common.CommonLog.Loggers.Out.Info("subSetDetailTitle() start")
+        ' P_strDataPath is joined straight to P_strDbName with no separator, so it must
+        ' already end with one.
+        Dim db As New Common.SQLiteDBHelper(P_strDataPath & P_strDbName)
         Try
             Dim dr() As DataRow
             Dim dtReg As New DataTable
             Dim drReader As SQLiteDataReader
-            ' P_strDataPath is joined straight to P_strDbName with no separator, so it must
-            ' already end with one.
-            Dim db As New Common.SQLiteDBHelper(P_strDataPath & P_strDbName)
             Dim dt As DataTable
 
 
@@ -159,13 +159,12 @@ Partial Public Class A_IngredientInfo
             End If
 
 
-            '==============================
-            'DBクローズ
-            db.subCloseDB()
-
         Catch ex As Exception
             Throw ex
         Finally
+            '==============================
+            'DBクローズ
+            db.subCloseDB()
             Common.CommonLog.Loggers.Out.Info("subSetDetailTitle() end")
         End Try
     End Sub
@@ -175,6 +174,7 @@ Partial Public Class A_IngredientInfo
     Private Sub subUpdateSubstanceInfo(ByVal pblnInapplicability As Boolean, Optional ByVal blnInit As Boolean = False)
 
         Common.CommonLog.Loggers.Out.Info("subUpdateSubstanceInfo(Boolean) start")
+        Dim db As SQLiteDBHelper = Nothing
         Try
             Dim dtSubstance As Common.CommonDataSet.MaterialDataTableDataTable
             Dim drSub() As DataRow
@@ -182,7 +182,6 @@ Partial Public Class A_IngredientInfo
             Dim dtInfo As DataTable
             Dim dtSubstanceKey As DataTable
             Dim drReader As SQLiteDataReader
-            Dim db As SQLiteDBHelper
 
 
             ' Merge with MissingSchemaAction.Ignore drops any query column the typed table lacks.
@@ -236,13 +235,10 @@ Partial Public Class A_IngredientInfo
                 End If
 
 
+                ' This is set before the Select, so every row's lookup is case-sensitive.
+                dtSubstance.CaseSensitive = True
                 'CAS番号を元に物質データを取得
                 drSub = dtSubstance.Select("CAS番号 = '" & ddr.CAS番号.Replace("'", "''") & "'")
-
-                ' This takes effect only for later Select calls, so the first row's lookup runs
-                ' with the table's earlier CaseSensitive setting and every later row's lookup is
-                ' case-sensitive.
-                dtSubstance.CaseSensitive = True
                 If drSub.Length <= 0 Then
                     ' A CAS number not found in M_SUBSTANCE clears the row's substance data and
                     ' moves on to the next row.
@@ -258,6 +254,7 @@ Partial Public Class A_IngredientInfo
                 Call subSetSubstance(ddr, CType(drSub(0), MaterialDataTableRow), olddr, P_blnSubUpdateFlg)
             Next
         Catch ex As Exception
+            If db IsNot Nothing Then db.subCloseDB()
             Throw ex
         Finally
             Common.CommonLog.Loggers.Out.Info("subUpdateSubstanceInfo(Boolean) end")
