@@ -178,7 +178,7 @@ Partial Public Class A_IngredientInfo
                         Else
                             'スプレッドシート用
                             If PartsNoCount = 1 Then
-                                dtlRowOld.MargeFlg2 = ""
+                                CType(Me.DetailDataSet.IngredientInfoDataTable.Rows(j - 1), CommonDataSet.IngredientInfoDataTableRow).MargeFlg2 = ""
                             Else
                                 ' At this point j is the first row past the group, so the group
                                 ' starts PartsNoCount rows earlier. Example: parts 1,1,2 at rows 0
@@ -197,7 +197,7 @@ Partial Public Class A_IngredientInfo
                             Else
                                 'スプレッドシート用
                                 If QualiNoCount = 1 Then
-                                    dtlRowOld.MargeFlg3 = ""
+                                    CType(Me.DetailDataSet.IngredientInfoDataTable.Rows(j - 1), CommonDataSet.IngredientInfoDataTableRow).MargeFlg3 = ""
                                 Else
                                     ' Columns 4 to 10 merge together by material number, in the
                                     ' same way as the parts columns. Example: materials 3,3,3
