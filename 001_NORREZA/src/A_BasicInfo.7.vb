@@ -595,8 +595,10 @@ Partial Public Class A_BasicInfo
                 Next
 
             Else
-                ' The same data-only clear is applied to the single active cell.
-                BasicSpread_Sheet.ClearRange(BasicSpread_Sheet.ActiveRowIndex, BasicSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                ' The same data-only clear is applied to the single active cell of an unlocked column.
+                If Not BasicSpread_Sheet.Columns(BasicSpread_Sheet.ActiveColumnIndex).Locked Then
+                    BasicSpread_Sheet.ClearRange(BasicSpread_Sheet.ActiveRowIndex, BasicSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                End If
             End If
 
             ' The Delete branch marks the key as handled, so the sheet does not repeat the

@@ -355,8 +355,10 @@ Partial Public Class A_Compounding
                     End If
                 Next
             Else
-                ' With no selection only the active cell is cleared.
-                CompoundSpread_Sheet.ClearRange(CompoundSpread_Sheet.ActiveRowIndex, CompoundSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                ' With no selection only the active cell is cleared, unless its column is locked.
+                If Not CompoundSpread_Sheet.Columns(CompoundSpread_Sheet.ActiveColumnIndex).Locked Then
+                    CompoundSpread_Sheet.ClearRange(CompoundSpread_Sheet.ActiveRowIndex, CompoundSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                End If
             End If
             ' Marking the key handled stops Spread from applying its own Delete behaviour.
             e.Handled = True

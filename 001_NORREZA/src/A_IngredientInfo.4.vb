@@ -545,7 +545,9 @@ Partial Public Class A_IngredientInfo
                 Next
             Else
                 ''ロックでない場合消除可能
-                IngredientSpread_Sheet.ClearRange(IngredientSpread_Sheet.ActiveRowIndex, IngredientSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                If Not (IngredientSpread_Sheet.Columns(IngredientSpread_Sheet.ActiveColumnIndex).Locked OrElse IngredientSpread_Sheet.ActiveColumnIndex = intArbitrarySubstance) Then
+                    IngredientSpread_Sheet.ClearRange(IngredientSpread_Sheet.ActiveRowIndex, IngredientSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                End If
             End If
             ' Marking the key handled stops the grid's own Delete handling from running after
             ' this.

@@ -668,7 +668,9 @@ Partial Public Class A_Regulation
                 Next cellRangeIndex
             Else
                 'セルをクリア
-                regulationFpSpread_Sheet.ClearRange(regulationFpSpread_Sheet.ActiveRowIndex, regulationFpSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                If Not regulationFpSpread_Sheet.Columns(regulationFpSpread_Sheet.ActiveColumnIndex).Locked Then
+                    regulationFpSpread_Sheet.ClearRange(regulationFpSpread_Sheet.ActiveRowIndex, regulationFpSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                End If
             End If
 
             ' The key is marked handled so the spread does not act on Delete a second time.
