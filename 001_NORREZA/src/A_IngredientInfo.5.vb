@@ -192,49 +192,49 @@ Partial Public Class A_IngredientInfo
                         End If
                         funcblnShowPopUp(intdefaultScreen, strdefaultOpenText, 1)
                     End If
-                ElseIf e.Column = 31 Then
-                    '修正履歴
-                    drIngredientInfoDataTableNowRow = DirectCast(DetailDataSet.IngredientInfoDataTable.Rows(IngredientSpread_Sheet.ActiveRowIndex), CommonDataSet.IngredientInfoDataTableRow)
+                End If
+            ElseIf e.Column = 31 Then
+                '修正履歴
+                drIngredientInfoDataTableNowRow = DirectCast(DetailDataSet.IngredientInfoDataTable.Rows(IngredientSpread_Sheet.ActiveRowIndex), CommonDataSet.IngredientInfoDataTableRow)
 
-                    If drIngredientInfoDataTableNowRow.IsIC01Null = True Then
-                        Exit Sub
-                    ElseIf Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.IC01) Then
-                        If Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.用途画面表示条件_08) Then
-                            strSplitString = drIngredientInfoDataTableNowRow.用途画面表示条件_08.Split(CChar(Me.strSemicolon))
+                If drIngredientInfoDataTableNowRow.IsIC01Null = True Then
+                    Exit Sub
+                ElseIf Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.IC01) Then
+                    If Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.用途画面表示条件_08) Then
+                        strSplitString = drIngredientInfoDataTableNowRow.用途画面表示条件_08.Split(CChar(Me.strSemicolon))
 
-                            If strSplitString.Length = 0 Then
-                                Exit Sub
-                            End If
-                            If strSplitString.Length > 0 Then
-                                intdefaultScreen = CInt(strSplitString(0))
-                            End If
-                            If strSplitString.Length = 2 Then
-                                strdefaultOpenText = strSplitString(1)
-                            End If
-                            funcblnShowPopUp(intdefaultScreen, strdefaultOpenText)
+                        If strSplitString.Length = 0 Then
+                            Exit Sub
                         End If
+                        If strSplitString.Length > 0 Then
+                            intdefaultScreen = CInt(strSplitString(0))
+                        End If
+                        If strSplitString.Length = 2 Then
+                            strdefaultOpenText = strSplitString(1)
+                        End If
+                        funcblnShowPopUp(intdefaultScreen, strdefaultOpenText)
                     End If
-                ElseIf e.Column = 33 Then
-                    '問合せ先
-                    drIngredientInfoDataTableNowRow = DirectCast(DetailDataSet.IngredientInfoDataTable.Rows(IngredientSpread_Sheet.ActiveRowIndex), CommonDataSet.IngredientInfoDataTableRow)
+                End If
+            ElseIf e.Column = 33 Then
+                '問合せ先
+                drIngredientInfoDataTableNowRow = DirectCast(DetailDataSet.IngredientInfoDataTable.Rows(IngredientSpread_Sheet.ActiveRowIndex), CommonDataSet.IngredientInfoDataTableRow)
 
-                    If drIngredientInfoDataTableNowRow.IsIC02Null = True Then
-                        Exit Sub
-                    ElseIf Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.IC02) Then
-                        If Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.用途画面表示条件_09) Then
-                            strSplitString = drIngredientInfoDataTableNowRow.用途画面表示条件_09.Split(CChar(Me.strSemicolon))
+                If drIngredientInfoDataTableNowRow.IsIC02Null = True Then
+                    Exit Sub
+                ElseIf Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.IC02) Then
+                    If Not String.IsNullOrEmpty(drIngredientInfoDataTableNowRow.用途画面表示条件_09) Then
+                        strSplitString = drIngredientInfoDataTableNowRow.用途画面表示条件_09.Split(CChar(Me.strSemicolon))
 
-                            If strSplitString.Length = 0 Then
-                                Exit Sub
-                            End If
-                            If strSplitString.Length > 0 Then
-                                intdefaultScreen = CInt(strSplitString(0))
-                            End If
-                            If strSplitString.Length = 2 Then
-                                strdefaultOpenText = strSplitString(1)
-                            End If
-                            funcblnShowPopUp(intdefaultScreen, strdefaultOpenText)
+                        If strSplitString.Length = 0 Then
+                            Exit Sub
                         End If
+                        If strSplitString.Length > 0 Then
+                            intdefaultScreen = CInt(strSplitString(0))
+                        End If
+                        If strSplitString.Length = 2 Then
+                            strdefaultOpenText = strSplitString(1)
+                        End If
+                        funcblnShowPopUp(intdefaultScreen, strdefaultOpenText)
                     End If
                 End If
             End If
