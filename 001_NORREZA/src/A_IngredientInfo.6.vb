@@ -83,11 +83,15 @@ Partial Public Class A_IngredientInfo
 
                     strTempText = String.Empty
                     If Not String.IsNullOrEmpty(Me.IngredientSpread_Sheet.Cells(lngrow, 1).Value) Then
-                        ' The value is passed through CDec and "0.####" before the checks.
+                        ' A numeric value is passed through CDec and "0.####" before the checks.
                         ' Trailing zeros are dropped and it is rounded to four decimals, so
                         ' "12.50000" becomes "12.5" and "1.23456" becomes "1.2346". The
                         ' digit-count check therefore sees the rounded text.
-                        strTempText = Common.CommonUtils.convertDecimalNumber(CDec(Me.IngredientSpread_Sheet.Cells(lngrow, 1).Value).ToString("0.####"), 1)
+                        If IsNumeric(Me.IngredientSpread_Sheet.Cells(lngrow, 1).Value) Then
+                            strTempText = Common.CommonUtils.convertDecimalNumber(CDec(Me.IngredientSpread_Sheet.Cells(lngrow, 1).Value).ToString("0.####"), 1)
+                        Else
+                            strTempText = CStr(Me.IngredientSpread_Sheet.Cells(lngrow, 1).Value)
+                        End If
                     End If
                     '「化審法含有量」が入力されている場合のみ
                     If P_FuncNullChk(strTempText) Then
@@ -167,7 +171,11 @@ Partial Public Class A_IngredientInfo
 
                     strTempText = String.Empty
                     If Not String.IsNullOrEmpty(Me.IngredientSpread_Sheet.Cells(lngrow, 3).Value) Then
-                        strTempText = Common.CommonUtils.convertDecimalNumber(CDec(Me.IngredientSpread_Sheet.Cells(lngrow, 3).Value).ToString("0.####"), 1)
+                        If IsNumeric(Me.IngredientSpread_Sheet.Cells(lngrow, 3).Value) Then
+                            strTempText = Common.CommonUtils.convertDecimalNumber(CDec(Me.IngredientSpread_Sheet.Cells(lngrow, 3).Value).ToString("0.####"), 1)
+                        Else
+                            strTempText = CStr(Me.IngredientSpread_Sheet.Cells(lngrow, 3).Value)
+                        End If
                     End If
                     '「化審法含有量2」が未入力の場合、エラー
                     If Not P_FuncNullChk(strTempText) Then
@@ -183,7 +191,7 @@ Partial Public Class A_IngredientInfo
                         If Not P_FunCheckNum(strTempText) Then
                             'エラーメッセージ表示
                             strMsg = String.Empty
-                            strMsg = funcstrGetHeaderCellText(1, 3) & P_FuncLeftBrackets() & funcstrGetHeaderCellText(1, 2) & P_FuncRightBrackets()
+                            strMsg = funcstrGetHeaderCellText(1, 3) & P_FuncLeftBrackets() & funcstrGetHeaderCellText(0, 2) & P_FuncRightBrackets()
                             P_SubSetMsg("AE00055", strFormName, (lngrow + 1).ToString(), strMsg, pdtError)
                             'エラーの場合セル色設定
                             P_SubSetErrorColor(Me.IngredientSpread_Sheet, lngrow, 3, False)
