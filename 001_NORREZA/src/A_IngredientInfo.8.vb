@@ -296,10 +296,11 @@ Partial Public Class A_IngredientInfo
         CommonLog.Loggers.Out.Info("funcblnShowElvInapplicability(String,String,Integer,Integer) start")
 
         Try
-            Dim frm As A_ElvInapplicability =
+            Using frm As A_ElvInapplicability =
                     New A_ElvInapplicability(pstrVer, pstrELVInapplicability, pintELVKikan, pintELVSelect, pStrCondition, pBlnEnable)
-            frm.Owner = Me
-            frm.ShowDialog()
+                frm.Owner = Me
+                frm.ShowDialog()
+            End Using
 
             ' Returns True once the dialog closes, whatever the user chose, so the caller cannot
             ' tell cancel from confirm by this value.
@@ -321,10 +322,11 @@ Partial Public Class A_IngredientInfo
         CommonLog.Loggers.Out.Info("funcblnShowRosh(String,String,Integer,Integer,Integer) start")
 
         Try
-            Dim frm As A_RoHsInapplicability =
+            Using frm As A_RoHsInapplicability =
                     New A_RoHsInapplicability(pstrVer, pstrRoHsInapplicability, pintRoHSKikan, pintRoHSAllTkl, pintRoHSSelect, pStrCondition, pBlnEnable)
-            frm.Owner = Me
-            frm.ShowDialog()
+                frm.Owner = Me
+                frm.ShowDialog()
+            End Using
 
             ' Returns True on every path that does not throw, the same as
             ' funcblnShowElvInapplicability.
@@ -345,9 +347,10 @@ Partial Public Class A_IngredientInfo
         CommonLog.Loggers.Out.Info("funcblnShowUseCode(Integer,String,String) start")
 
         Try
-            Dim frm As A_UseCodeSelect = New A_UseCodeSelect(pIntKbn, pStrCode, pStrCategory, pBlnEnable)
-            frm.Owner = Me
-            frm.ShowDialog()
+            Using frm As A_UseCodeSelect = New A_UseCodeSelect(pIntKbn, pStrCode, pStrCategory, pBlnEnable)
+                frm.Owner = Me
+                frm.ShowDialog()
+            End Using
 
             ' Returns True on every path that does not throw, whatever was chosen in the dialog.
             Return True
@@ -467,7 +470,7 @@ Partial Public Class A_IngredientInfo
                 ' value, so 25.123456 becomes "25.1235".
                 dtbHeader.Rows(0)(C_MASS_RATE) = CommonUtils.convertDecimalNumber(decTemp.ToString("0.####"), 1)
             Else
-                dtbHeader.Rows(0)(C_MASS_TOTAIL) = String.Empty
+                dtbHeader.Rows(0)(C_MASS_RATE) = String.Empty
             End If
 
             Return dtbHeader
