@@ -343,9 +343,9 @@ Partial Public Class A_IngredientInfo
 
                         ' The three marks come from the first row met for this CAS number in RowNo
                         ' order, not from every row of the group.
-                        Dim strSvhcNo As String = CType(drFindData(intCnt).Item("LR06"), String)
-                        Dim strReachNo As String = CType(drFindData(intCnt).Item("LR07"), String)
-                        Dim strRohsNo As String = CType(drFindData(intCnt).Item("LR04"), String)
+                        Dim strSvhcNo As String = drFindData(intCnt).Item("LR06").ToString
+                        Dim strReachNo As String = drFindData(intCnt).Item("LR07").ToString
+                        Dim strRohsNo As String = drFindData(intCnt).Item("LR04").ToString
 
                         ' The SVHC number and the product content rate are filled only when some
                         ' row fed decSubstance. Otherwise SVHC shows "-" and the rate cell stays
