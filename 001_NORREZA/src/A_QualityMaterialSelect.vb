@@ -358,23 +358,19 @@ Public Class A_QualityMaterialSelect
             ' Clone copies only the columns, not the rows. mdtbUseNew ends up with one row per
             ' usage and feeds the usage list and name lookups.
             mdtbUseNew = mdtbPara.Clone()
-            Dim temp As String = String.Empty
-            ' Only adjacent rows with the same MATERIAL_ID are merged. The query has no ORDER BY,
-            ' so this keeps one row per usage only when the rows for a usage come back next to
-            ' each other. Example: IDs A,A,B,A give A,B,A.
+            ' A row is imported only when its MATERIAL_ID is not yet in mdtbUseNew, so one row
+            ' per usage is kept in first-seen order. Example: IDs A,A,B,A give A,B.
             For i = 0 To mdtbPara.Rows.Count - 1
-                ' Row 0 is imported here and becomes temp, so the equality test below skips it
-                ' rather than importing it a second time.
+                ' Row 0 is imported here, so the lookup test below skips it rather than importing
+                ' it a second time.
                 If i = 0 Then
-                    temp = Convert.ToString(mdtbPara.Rows(i).Item("MATERIAL_ID"))
                     mdtbUseNew.ImportRow(mdtbPara.Rows(i))
                 End If
-                If temp.Equals(Convert.ToString(mdtbPara.Rows(i).Item("MATERIAL_ID"))) Then
+                If mdtbUseNew.Select("MATERIAL_ID = '" & Replace(Convert.ToString(mdtbPara.Rows(i).Item("MATERIAL_ID")), "'", "''") & "'").Length > 0 Then
                     'skip
                 Else
                     mdtbUseNew.ImportRow(mdtbPara.Rows(i))
                 End If
-                temp = Convert.ToString(mdtbPara.Rows(i).Item("MATERIAL_ID"))
             Next
             '
             For index As Integer = 0 To mdtbUseNew.Rows.Count() - 1
@@ -403,12 +399,13 @@ Public Class A_QualityMaterialSelect
                 End If
             Next
 
-            'データベース接続解除
-            sqlite.subCloseDB()
-
         Catch ex As Exception
             Throw ex
         Finally
+            'データベース接続解除
+            If sqlite IsNot Nothing Then
+                sqlite.subCloseDB()
+            End If
             CommonLog.Loggers.Out.Info("subMaterialAll() end ")
         End Try
     End Sub
