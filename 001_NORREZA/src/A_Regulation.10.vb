@@ -445,15 +445,15 @@ Partial Public Class A_Regulation
     ''' <param name="strUseCode">セットする用途コード</param>
     ''' <remarks></remarks>
     Public Sub subSetUseCode(ByVal strUseCode As String, ByVal strRegulationID As String, ByVal strUseID As String)
-        ' Writes the chosen use code to the last row of the first selected range. The sheet and
-        ' RegulationDataTable are both updated at that same index. At least one selection must
-        ' exist, or r(0) throws.
+        ' Writes the chosen use code to the last row of the first selected range. The sheet row at
+        ' that index and the RegulationDataTable row shown there (in the sheet's sort order) are
+        ' both updated. At least one selection must exist, or r(0) throws.
         CommonLog.Loggers.Out.Info("subSetUseCode(String) start")
         Try
             Dim r() As FarPoint.Win.Spread.Model.CellRange = regulationFpSpread_Sheet.GetSelections()
             Dim intRecordIndex As Integer = r(0).Row + r(0).RowCount - 1
 
-            Dim row As CommonDataSet.RegulationDataTableRow = DetailDataSet.RegulationDataTable.Item(intRecordIndex)
+            Dim row As CommonDataSet.RegulationDataTableRow = DetailDataSet.RegulationDataTable.Select(String.Empty, "並び順 asc, YN_SORT_FLG asc")(intRecordIndex)
 
             regulationFpSpread_Sheet.Cells(intRecordIndex, 12).Value = strUseCode
             If Not String.IsNullOrEmpty(strUseCode) Then
@@ -465,9 +465,9 @@ Partial Public Class A_Regulation
                 regulationFpSpread_Sheet.Cells(intRecordIndex, 12).ForeColor = Color.Red
                 regulationFpSpread_Sheet.Cells(intRecordIndex, 12).HorizontalAlignment = CellHorizontalAlignment.Center
             End If
-            DetailDataSet.RegulationDataTable.Item(intRecordIndex).規制用途コード = strUseCode
-            DetailDataSet.RegulationDataTable.Item(intRecordIndex).規制種別ID = strRegulationID
-            DetailDataSet.RegulationDataTable.Item(intRecordIndex).用途コードID = strUseID
+            row.規制用途コード = strUseCode
+            row.規制種別ID = strRegulationID
+            row.用途コードID = strUseID
         Catch ex As Exception
             Throw ex
         Finally
