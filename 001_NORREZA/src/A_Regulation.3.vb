@@ -634,14 +634,21 @@ Partial Public Class A_Regulation
             'グリッド内容クリア
             subClearDataGrid(False)
 
-            ' Unlike the update and release paths, the substance and area lists are not reloaded
-            ' here and no work file is laid over the result.
+            ' Unlike the update and release paths, no work file is laid over the result.
             Common.CommonUtils.P_IECSubStanceListCurVersion = Common.CommonUtils.P_IECSubStanceListMaxVersion
             Common.CommonUtils.P_MIECRelationCurVersion = Common.CommonUtils.P_MIECRelationMaxVersion
 
             '入力地域内容取得
             Call subDtbGetAreaInfo()
 
+            '２　IEC物質データ取得
+            subGetMaterialList()
+
+            '２　地域別IEC物質設定
+            subGetAreaSubstance()
+
+            '地域別規制対象提示
+            subGetAreaReguration()
 
             '規制対象一覧に表示する
             subInitRegulation()
@@ -685,9 +692,9 @@ Partial Public Class A_Regulation
             '全コントロールを使用不能にします。
             Common.CommonUtils.P_SubDisable(Me)
 
-            ' Only the substance-list version decides here, so a differing relation version alone
-            ' does not trigger a refresh.
-            If Common.CommonUtils.P_IECSubStanceListCurVersion = Common.CommonUtils.P_IECSubStanceListMaxVersion Then
+            ' A refresh is skipped only when both the substance-list and relation versions are current.
+            If Common.CommonUtils.P_IECSubStanceListCurVersion = Common.CommonUtils.P_IECSubStanceListMaxVersion _
+                AndAlso Common.CommonUtils.P_MIECRelationCurVersion = Common.CommonUtils.P_MIECRelationMaxVersion Then
                 'AI00013 システムで管理している最新データをお使いのため、最新化する必要はありません。 ()
                 Call Common.CommonUtils.P_FuncMsgDisp("AI00013")
                 Exit Sub
