@@ -314,7 +314,7 @@ Partial Public Class A_Regulation
                         Dim blnVisibleRow2 As Boolean = True
                         ' With the column 2 filter on, a row is hidden when its 変換有無 is empty or
                         ' reads False.
-                        If blnChecked1 AndAlso (String.IsNullOrEmpty(DetailDataSet.RegulationDataTable(intRowCnt).変換有無) Or CBool(DetailDataSet.RegulationDataTable(intRowCnt).変換有無) = False) Then
+                        If blnChecked1 AndAlso (String.IsNullOrEmpty(DetailDataSet.RegulationDataTable(intRowCnt).変換有無) OrElse CBool(DetailDataSet.RegulationDataTable(intRowCnt).変換有無) = False) Then
                             blnVisibleRow1 = False
                         End If
                         ' With the column 8 filter on, rows whose text is "N" are hidden; any
@@ -680,6 +680,7 @@ Partial Public Class A_Regulation
             'スプレッド検索
             Dim searchForm As New A_SpreadSearch(regulationFpSpread, "")
             searchForm.ShowDialog()
+            searchForm.Dispose()
         End If
     End Sub
 
