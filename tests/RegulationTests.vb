@@ -278,6 +278,8 @@ Public Class RegulationTests
         ClickCell(Spread(reg), 1, 3)
         Click(reg, "btn_Put")
         Assert.Equal({"IEC-0001", "IEC-0002", "IEC-0002", "IEC-0007"}, Column(reg, 3).Take(4).ToArray())
+        Assert.NotEqual("", sheet.Cells(1, 17).Text)
+        Assert.Equal(sheet.Cells(1, 17).Text, sheet.Cells(2, 17).Text)   ' the copy keeps the threshold the check reads
         Assert.Equal(9, Ctl(Of CommonDataSet)(reg, "DetailDataSet").RegulationDataTable.Count)
 
         ClickCell(Spread(reg), 2, 3)

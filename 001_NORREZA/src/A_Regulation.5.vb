@@ -125,6 +125,7 @@ Partial Public Class A_Regulation
                     newRegulationDataRow.規制コメント = String.Empty
                 End If
                 newRegulationDataRow.規制含有判定 = clickRegulationRow.規制含有判定
+                newRegulationDataRow.閾値 = clickRegulationRow.閾値
 
                 ' Type ID and use code are not copied from the clicked row, so the new row starts
                 ' without them.
