@@ -328,10 +328,10 @@ Partial Public Class A_Regulation
                 .Append(" FROM  M_MATERIAL_LIST ")
             End With
             sqlite.subExecuteDataTable(strSql.ToString(), prms, MaterialListDataTable)
-            sqlite.subCloseDB()
         Catch ex As Exception
             Throw ex
         Finally
+            If Not IsNothing(sqlite) Then sqlite.subCloseDB()
             'Loggerクラス
             CommonLog.Loggers.Out.Info("subGetMaterialList() end")
         End Try
@@ -463,7 +463,6 @@ Partial Public Class A_Regulation
             ' The helper fills the table it is given, so the rows of an earlier load are dropped first.
             areaInfoDataTable.Clear()
             sqlite.subExecuteDataTable(strSql.ToString(), prms, areaInfoDataTable)
-            sqlite.subCloseDB()
 
 
             ' The sort is skipped for an empty result, so the unsorted empty table is kept.
@@ -484,6 +483,7 @@ Partial Public Class A_Regulation
         Catch ex As Exception
             Throw ex
         Finally
+            If Not IsNothing(sqlite) Then sqlite.subCloseDB()
             'Loggerクラス
             CommonLog.Loggers.Out.Info("subDtbGetAreaInfo() end")
         End Try
