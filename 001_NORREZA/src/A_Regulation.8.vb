@@ -185,6 +185,7 @@ Partial Public Class A_Regulation
             sqlite.subExecuteDataTable(strSQLBuf.ToString(), parameterArray, areaSubstanceDataTable)
             sqlite.subCloseDB()
         Catch ex As Exception
+            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             Throw ex
         Finally
             'ログ出力
@@ -223,6 +224,7 @@ Partial Public Class A_Regulation
             sqlite.subExecuteDataTable(strSQLBuf.ToString(), parameterArray, mdtbAreaReguration)
             sqlite.subCloseDB()
         Catch ex As Exception
+            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             Throw ex
         Finally
             'ログ出力
