@@ -360,17 +360,22 @@ Partial Public Class A_RoHsInapplicability
                     '選択されたコード情報を受け取る
                     ' 一覧の「適用規格」列の「文字列」条件をセットする。
                     If Not strSelectCode.Equals(String.Empty) Then
+                        Dim itemIdx As Integer = 0
                         For idx As Integer = 0 To dtbPara.Rows.Count - 1
+                            If C_NOEXEMPTION_CD.Equals(dtbPara.Rows(idx).Item(C_USE_ID)) OrElse C_BELOWTHRESHOLD_CD.Equals(dtbPara.Rows(idx).Item(C_USE_ID)) Then
+                                Continue For
+                            End If
                             ' The Ｂ－１ and Ｂ－１２ codes are never preselected, because their rows are
                             ' not in the list.
                             If Not strSelectCode.Equals(C_NOEXEMPTION_CD) AndAlso
                                      Not strSelectCode.Equals(C_BELOWTHRESHOLD_CD) AndAlso
                                      strSelectCode.Equals(dtbPara.Rows(idx).Item(C_USE_ID).ToString()) Then
-                                ListView1.Items(idx).Selected = True
+                                ListView1.Items(itemIdx).Selected = True
                                 ListView1.Focus()
-                                ListView1.EnsureVisible(idx)
+                                ListView1.EnsureVisible(itemIdx)
                                 Exit For
                             End If
+                            itemIdx += 1
                         Next
                     End If
                 End If
