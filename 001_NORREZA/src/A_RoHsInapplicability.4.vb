@@ -246,7 +246,7 @@ Partial Public Class A_RoHsInapplicability
         Dim strSqlList As String = String.Empty
         Dim StrSqlwhere As String = String.Empty
         Try
-            ' A new helper is opened for each call and closed once the query has filled the table.
+            ' A new helper is opened for each call and closed once the query has finished.
             sqlite = New SQLiteDBHelper(CommonUtils.P_strDataPath & CommonUtils.P_strDbName)
             sqlite.subOpenDB()
 
@@ -289,8 +289,6 @@ Partial Public Class A_RoHsInapplicability
             strSqlList = C_MSTGET_SQL & StrSqlwhere & C_MSTGET_SQL_ORDER
             Call sqlite.subExecuteDataTable(strSqlList, Nothing, dat)
 
-            sqlite.subCloseDB()
-
             ' MissingSchemaAction.Ignore drops any result column the typed table lacks, so the SQL
             ' aliases must match its column names exactly or those values are lost.
             dtbResult.Merge(dat, True, MissingSchemaAction.Ignore)
@@ -300,6 +298,9 @@ Partial Public Class A_RoHsInapplicability
         Catch ex As Exception
             Throw ex
         Finally
+            If sqlite IsNot Nothing Then
+                sqlite.subCloseDB()
+            End If
             CommonLog.Loggers.Out().Info("funcdtbGetApplication() end")
         End Try
     End Function
