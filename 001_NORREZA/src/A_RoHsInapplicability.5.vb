@@ -169,6 +169,8 @@ Partial Public Class A_RoHsInapplicability
                     Dim strSearchKey As String = txt_SearchKey.Text
                     '2012-07-18 Ⅰ-4.ワイルドカード、BLANK対策 START
                     strSearchKey = strSearchKey.Replace("'", "''")
+                    ' Each [ and ] in the key is bracketed so that it matches literally.
+                    strSearchKey = System.Text.RegularExpressions.Regex.Replace(strSearchKey, "[\[\]]", "[$0]")
                     ' A key that is only % or * is wrapped in brackets. The pattern becomes
                     ' '%[%]%' or '%[*]%' and matches rows whose LANGUAGEFLAG contains that
                     ' character.
@@ -299,6 +301,7 @@ Partial Public Class A_RoHsInapplicability
                     Dim strSearchKey As String = txt_SearchKey.Text
                     '2012-07-18 Ⅰ-4.ワイルドカード、BLANK対策 START
                     strSearchKey = strSearchKey.Replace("'", "''")
+                    strSearchKey = System.Text.RegularExpressions.Regex.Replace(strSearchKey, "[\[\]]", "[$0]")
                     If "%".Equals(strSearchKey) OrElse "*".Equals(strSearchKey) Then
                         drSearch = dtbPara.Select("LANGUAGEFLAG LIKE '%[" & strSearchKey & "]%'", C_DISPLAY_STRING)
                     ElseIf strSearchKey.IndexOf("%") >= 0 OrElse strSearchKey.IndexOf("*") >= 0 Then
