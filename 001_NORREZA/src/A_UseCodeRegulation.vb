@@ -142,11 +142,12 @@ Public Class A_UseCodeRegulation
                 ' the same row. For rows (R1,U1) and (R2,U2), the IDs become "R1,R2" and the codes
                 ' become "U1,U2".
                 For Each row As DataGridViewRow In dataGridView.SelectedRows
-                    ' Assumes the grid row index equals the row index in dtbDispRegulation.
-                    Dim strRegurationId As String = dtbDispRegulation(row.Index).規制種別ID
-                    Dim strUseId_Before As String = dtbDispRegulation(row.Index).用途コード
-                    Dim strRegulation As String = dtbDispRegulation(row.Index).法規制
-                    Dim strDisplayString As String = dtbDispRegulation(row.Index).表示記号
+                    ' The data row is taken from the grid row's bound item, so sorting does not matter.
+                    Dim drvRow As CommonDataSet.UseCodeRegulationDataTableRow = CType(CType(row.DataBoundItem, DataRowView).Row, CommonDataSet.UseCodeRegulationDataTableRow)
+                    Dim strRegurationId As String = drvRow.規制種別ID
+                    Dim strUseId_Before As String = drvRow.用途コード
+                    Dim strRegulation As String = drvRow.法規制
+                    Dim strDisplayString As String = drvRow.表示記号
                     strUseSetumei = (strUseSetumei & ("," & strRegulation & "-" & strDisplayString))
                     strIDList = (strIDList & ("," & strRegurationId))
                     strCode = (strCode & ("," & strUseId_Before))
@@ -503,7 +504,6 @@ Public Class A_UseCodeRegulation
             addSql &= " ORDER  BY MAR.ROWID ASC"
             sqlStr = C_REGULATION_SQL & strAreaId & ")" & addSql
             sqlite.subExecuteDataTable(sqlStr, paraArr, dtb)
-            sqlite.subCloseDB()
 
             dtbUseCodeRegulation = New CommonDataSet.UseCodeRegulationDataTableDataTable
             dtbUseCodeRegulation.Merge(dtb, True, MissingSchemaAction.Ignore)
@@ -525,6 +525,9 @@ Public Class A_UseCodeRegulation
         Catch ex As Exception
             Throw ex
         Finally
+            If sqlite IsNot Nothing Then
+                sqlite.subCloseDB()
+            End If
             CommonLog.Loggers.Out.Info("funcSetUseCodeRegulation() end ")
         End Try
     End Function
