@@ -362,8 +362,8 @@ Public Class A_UseCodeSelect
 
                 Me.txt_Sign.Text = strSign
 
-                Me.txt_S_IssueDate.Text = dtbViewData.Rows(intSelectedIndex)(enmDataCol.EFFECTIVE_DATE)
-                Me.txt_Deadline.Text = dtbViewData.Rows(intSelectedIndex)(enmDataCol.TERM_DATE)
+                Me.txt_S_IssueDate.Text = If(IsDBNull(dtbViewData.Rows(intSelectedIndex)(enmDataCol.EFFECTIVE_DATE)), String.Empty, CStr(dtbViewData.Rows(intSelectedIndex)(enmDataCol.EFFECTIVE_DATE)))
+                Me.txt_Deadline.Text = If(IsDBNull(dtbViewData.Rows(intSelectedIndex)(enmDataCol.TERM_DATE)), String.Empty, CStr(dtbViewData.Rows(intSelectedIndex)(enmDataCol.TERM_DATE)))
 
                 '言語に応じて値を変更
                 If CommonUtils.P_strLanName.Equals("Japanese") Then
@@ -708,13 +708,14 @@ Public Class A_UseCodeSelect
             '参照したテーブル日付を選択
             sqlite.subExecuteDataTable(C_MSTGET_SQL, params, dtbViewData)
 
-            sqlite.subCloseDB()
-
             Return dtbViewData
 
         Catch ex As Exception
             Throw ex
         Finally
+            If sqlite IsNot Nothing Then
+                sqlite.subCloseDB()
+            End If
             CommonLog.Loggers.Out().Info("funcDtbGetViewData() end")
         End Try
 
