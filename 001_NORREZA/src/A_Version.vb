@@ -228,10 +228,12 @@ Public Class A_Version
             'MAXのバージョン取得
             sqlite.subExecuteDataTable(C_GET_VER_SQL, params, dtSubsystem)
             funcDtbGetVer = dtSubsystem
-            sqlite.subCloseDB()
         Catch ex As Exception
             Throw ex
         Finally
+            If sqlite IsNot Nothing Then
+                sqlite.subCloseDB()
+            End If
             Common.CommonLog.Loggers.Out.Info("funcDtbGetVer() end RETURN=" & funcDtbGetVer.ToString)
         End Try
     End Function
