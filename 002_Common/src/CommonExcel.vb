@@ -56,7 +56,9 @@ Public Class CommonExcel
             End If
         End If
         If boolNewFlg Then
-            funcBoolNewExcelFile()
+            If Not funcBoolNewExcelFile() Then
+                Return False
+            End If
         End If
         ' Excelアプリケーションの設定
         appXls = CreateObject("Excel.Application")
@@ -159,10 +161,10 @@ Public Class CommonExcel
             End If
             Dim intDtRow As Integer = dtValue.Rows.Count
             Dim intDtColumn As Integer = dtValue.Columns.Count
-            ' VB array bounds are upper indexes, so the array is (rows + 1) x (columns + 1). This
-            ' matches the Resize(intDtRow + 1, intDtColumn + 1) target below; cells with no table
+            ' VB array bounds are upper indexes, so the array is rows x columns. This
+            ' matches the Resize(intDtRow, intDtColumn) target below; cells with no table
             ' data stay Nothing.
-            Dim dtTemp(intDtRow, intDtColumn) As Object
+            Dim dtTemp(intDtRow - 1, intDtColumn - 1) As Object
             If blnInsFlg = 1 AndAlso dtValue.Rows.Count > 4 Then
                 ' strStartPostion must be a column A address such as "A6"; removing "A" leaves the
                 ' row number. Any other column makes CInt throw and the call return False.
@@ -173,7 +175,7 @@ Public Class CommonExcel
                 Dim strIns As String = "A" + Convert.ToString(intTemRow + 1) + ":A" + (intTemRow + dtValue.Rows.Count - 4).ToString
                 wsSheet.Range(strIns).Insert()
                 appXls.CutCopyMode = Excel.XlCutCopyMode.xlCut
-            ElseIf blnInsFlg = 3 Then
+            ElseIf blnInsFlg = 3 AndAlso dtValue.Rows.Count > 1 Then
                 Dim intTemRow As Integer = CInt(strStartPostion.Replace("A", ""))
                 wsSheet.Range(Convert.ToString(intTemRow) + ":" + Convert.ToString(intTemRow)).Copy()
                 ' Inserts Count - 1 copies of the start row. For example, start A6 with 5 rows
@@ -230,14 +232,16 @@ Public Class CommonExcel
                 j = 0
                 i = i + 1
             Next
-            If Not blnFromrtFlg Then
+            If Not blnFromrtFlg AndAlso intDtRow > 0 AndAlso intDtColumn > 0 Then
                 ' The start row is pasted over the whole target before the values are written.
                 ' xlPasteAll also pastes the start row's values, so reversing the order would
                 ' overwrite the data.
-                wsSheet.Range(strStartPostion).Resize(1, intDtColumn + 1).Copy()
-                wsSheet.Range(strStartPostion).Resize(intDtRow + 1, intDtColumn + 1).PasteSpecial(Excel.XlPasteType.xlPasteAll, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone, Type.Missing, Type.Missing)
+                wsSheet.Range(strStartPostion).Resize(1, intDtColumn).Copy()
+                wsSheet.Range(strStartPostion).Resize(intDtRow, intDtColumn).PasteSpecial(Excel.XlPasteType.xlPasteAll, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone, Type.Missing, Type.Missing)
             End If
-            wsSheet.Range(strStartPostion).Resize(intDtRow + 1, intDtColumn + 1).Value = dtTemp
+            If intDtRow > 0 AndAlso intDtColumn > 0 Then
+                wsSheet.Range(strStartPostion).Resize(intDtRow, intDtColumn).Value = dtTemp
+            End If
             '罫線
             Dim intTemRowIf As Integer = 6
             ' Merge rows assume the data starts at sheet row 6, whatever strStartPostion is. A row
