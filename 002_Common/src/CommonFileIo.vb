@@ -141,6 +141,9 @@ Public Class CommonFileIo
         'OpenFileDialogクラスのインスタンスを作成
         Dim ofd As OpenFileDialog = New OpenFileDialog()
         Dim strFilePath As String = String.Empty
+        If Not String.IsNullOrEmpty(strFloderName) Then
+            ofd.InitialDirectory = strFloderName
+        End If
         'タイトルを設定する
         If Not String.IsNullOrEmpty(strTitle) Then
             ofd.Title = strTitle
