@@ -66,8 +66,8 @@ Partial Public Class CommonXMLFileNORREZA
             If strCommentList.Length > 1 Then
                 structClientInfo.エリア = strCommentList(0)
                 structClientInfo.伝達事項 = strCommentList(1)
-                structClientInfo.依頼者情報入力フラグ = strCommentList(2)
-                structClientInfo.部署名英 = strCommentList(3)
+                If strCommentList.Length > 2 Then structClientInfo.依頼者情報入力フラグ = strCommentList(2)
+                If strCommentList.Length > 3 Then structClientInfo.部署名英 = strCommentList(3)
             End If
             ' Requester details are read only when the third comment field is "1". Otherwise the
             ' returned record keeps only what subNew and the query list set.
@@ -242,9 +242,9 @@ Partial Public Class CommonXMLFileNORREZA
                 ' 発行者：部署名英
                 structPublisherInfo.部署名英 = strCommentList(1)
                 ' 承認者：部署名英
-                structConfirmerInfo.部署名英 = strCommentList(2)
+                If strCommentList.Length > 2 Then structConfirmerInfo.部署名英 = strCommentList(2)
                 ' 承認者：承認日
-                structConfirmerInfo.承認日 = strCommentList(3)
+                If strCommentList.Length > 3 Then structConfirmerInfo.承認日 = strCommentList(3)
             End If
 
             ' Inside Response the reads expect Authorizer, then Contact, then SupplyCompany.
@@ -400,15 +400,15 @@ Partial Public Class CommonXMLFileNORREZA
                     ' 規制情報確定日時
                     .規制情報確定日時 = strCommentList(1)
                     ' 成分情報入力状況
-                    .成分情報入力状況 = strCommentList(2)
+                    If strCommentList.Length > 2 Then .成分情報入力状況 = strCommentList(2)
                     ' 成分情報確定日時
-                    .成分情報確定日時 = strCommentList(3)
+                    If strCommentList.Length > 3 Then .成分情報確定日時 = strCommentList(3)
                     ' 取込XMLステータス
-                    .取込XMLステータス = strCommentList(4)
+                    If strCommentList.Length > 4 Then .取込XMLステータス = strCommentList(4)
                     ' 改訂日
-                    .改訂日 = strCommentList(5)
-                    .メーカ名 = strCommentList(6)
-                    .コメント = strCommentList(7)
+                    If strCommentList.Length > 5 Then .改訂日 = strCommentList(5)
+                    If strCommentList.Length > 6 Then .メーカ名 = strCommentList(6)
+                    If strCommentList.Length > 7 Then .コメント = strCommentList(7)
                 End If
                 ' 報告単位
                 strUnitType = readerMain.GetAttribute(C_TAB_UNITTYPE)
