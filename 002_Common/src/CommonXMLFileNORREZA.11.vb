@@ -66,6 +66,7 @@ Partial Public Class CommonXMLFileNORREZA
                 ' it, the first row's VER_SUBSTANCE_LIST is used.
                 SQLiteDBHelper.subExecuteDataTable(C_VERSION_SQL, Nothing, dtVersion)
                 If dtVersion.Rows.Count <= 0 Then
+                    strMsg = "AE00198"
                     Return False
                 End If
                 strVerSubstanceList = dtVersion.Rows(0).Item("VER_SUBSTANCE_LIST").ToString
@@ -402,9 +403,13 @@ Partial Public Class CommonXMLFileNORREZA
                                     'check the regulation name
                                     strWork = String.Empty : strWorkElvAppExp = String.Empty
 
-                                    ' Only the display strings and use codes are reset per
-                                    ' substance. The ELV/RoHS class and period flags and
-                                    ' RoHS全カテゴリー change only when a matching exemption is found.
+                                    ' The display strings, use codes, the ELV/RoHS class and
+                                    ' period flags and RoHS全カテゴリー are reset per substance.
+                                    .ELV選択条件区分 = 0
+                                    .ELV適用除外期間 = 0
+                                    .RoHS選択条件区分 = 0
+                                    .RoHS適用除外期間 = 0
+                                    .RoHS全カテゴリー = 0
                                     .LR01_Inapplicability = String.Empty
                                     .LR02_Inapplicability = String.Empty
                                     .ELV_Inapplicability = String.Empty
@@ -669,8 +674,7 @@ Partial Public Class CommonXMLFileNORREZA
                                     ' Rows.Add copies the current ItemArray, so the single row
                                     ' object is reused as a template for every row. Any field not
                                     ' reassigned for this substance keeps the value from the
-                                    ' previous row. This applies to the ELV/RoHS class and period
-                                    ' flags, to RoHS全カテゴリー, and to 任意報告物質該当 when its flag text is
+                                    ' previous row. This applies to 任意報告物質該当 when its flag text is
                                     ' neither 0 nor 1.
                                     dtbInfo.Rows.Add(drwIngredientInfo.ItemArray)
                                 Next
