@@ -291,6 +291,10 @@ Partial Public Class CommonXMLFileNORREZA
             End If
         Catch ex As Exception
             Throw ex
+        Finally
+            If clsDBHelper IsNot Nothing Then
+                clsDBHelper.subCloseDB()
+            End If
         End Try
 
         funcstrJudgeYN = strJudgeFlg
@@ -348,8 +352,6 @@ Partial Public Class CommonXMLFileNORREZA
 
             Call db.subExecuteDataTable(sbSql.ToString, TmpParams, tmpdtbAreaInfo)
 
-            db.subCloseDB()
-
             ' Merge matches columns by name, so the aliases above must equal the column names of
             ' the typed table. Result columns the typed table lacks are dropped.
             dtbAreaInfo.Merge(tmpdtbAreaInfo.DefaultView.ToTable, True, MissingSchemaAction.Ignore)
@@ -358,6 +360,9 @@ Partial Public Class CommonXMLFileNORREZA
             Throw ex
 
         Finally
+            If db IsNot Nothing Then
+                db.subCloseDB()
+            End If
             CommonLog.Loggers.Out().Info("SubAreaInfo(DataTable) end")
         End Try
 
