@@ -59,7 +59,7 @@ Partial Public Class CommonXMLFileNORREZA
         dtbTempData = New CommonDataSet.RegulationDataTableDataTable
         dtbJGPSSITempData = New CommonDataSet.RegulationDataTableDataTable
         dtbIngredientInfoDataTable = New CommonDataSet.IngredientInfoDataTableDataTable
-        dtbErrWork = New CommonDataSet.ErrorDataTableDataTable
+        dtbErrWork = dtb300Error
         dtbTemp = New DataTable
         dtbTempUse = New DataTable
         dtbTempRegulation = New DataTable
@@ -183,9 +183,9 @@ Partial Public Class CommonXMLFileNORREZA
                                                         For Each drTemp In dtbTemp.Rows
                                                             If drTemp.Item("CAS_NO").Equals(drAreaSubstance.CASNo) Then
                                                                 '規制含有率
-                                                                If String.IsNullOrEmpty(drAreaSubstance.化合物含有量) OrElse String.IsNullOrWhiteSpace(drProduct.質量) OrElse "0".Equals(drProduct.質量) Then
-                                                                    ' An empty amount, a blank mass, or a mass of
-                                                                    ' exactly "0" gives "0" instead of dividing.
+                                                                If String.IsNullOrEmpty(drAreaSubstance.化合物含有量) OrElse String.IsNullOrWhiteSpace(drProduct.質量) OrElse CDec(drProduct.質量) = 0 Then
+                                                                    ' An empty amount, a blank mass, or a mass equal
+                                                                    ' to zero gives "0" instead of dividing.
                                                                     drSetAreaInfo.規制含有率 = "0"
                                                                 Else
                                                                     ' Concentration is 化合物含有量 × 0.001 ÷ 質量 × 1,000,000,
@@ -308,7 +308,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                     ''用途部位単位で物質情報を格納
                                                 Else
                                                     '規制含有率
-                                                    If String.IsNullOrEmpty(drAreaSubstance.化合物含有量) OrElse String.IsNullOrWhiteSpace(drProduct.質量) OrElse "0".Equals(drProduct.質量) Then
+                                                    If String.IsNullOrEmpty(drAreaSubstance.化合物含有量) OrElse String.IsNullOrWhiteSpace(drProduct.質量) OrElse CDec(drProduct.質量) = 0 Then
                                                         drSetAreaInfo.規制含有率 = "0"
                                                     Else
                                                         ' Same concentration formula and zero guard as the
@@ -447,7 +447,7 @@ Partial Public Class CommonXMLFileNORREZA
                                             If drSetAreaInfo.規制CAS番号.Equals(drAreaSubstance.CASNo) Then
 
                                                 ''規制含有率
-                                                If String.IsNullOrEmpty(drAreaSubstance.化合物含有量) OrElse String.IsNullOrWhiteSpace(drProduct.質量) OrElse "0".Equals(drProduct.質量) Then
+                                                If String.IsNullOrEmpty(drAreaSubstance.化合物含有量) OrElse String.IsNullOrWhiteSpace(drProduct.質量) OrElse CDec(drProduct.質量) = 0 Then
                                                     drSetAreaInfo.規制含有率 = "0"
                                                 Else
                                                     ' Same concentration formula, applied to the first
@@ -742,7 +742,7 @@ Partial Public Class CommonXMLFileNORREZA
             Next
 
             drArea = dtbTempData.Select("規制含有判定 = 'Y'")
-            If drArea.Length > 1 Then
+            If drArea.Length > 0 Then
                 drProduct.含有判定 = "Y"
             Else
                 ' An empty dtbTempData also passes this test (0 = 0), so a product with no
