@@ -134,7 +134,7 @@ Partial Public Class CommonXMLFileNORREZA
       ' Only a strict winner is returned. A tie, or all scores zero, falls through to Nothing, as
       ' a binary file does.
       If euc > sjis AndAlso euc > utf8 Then
-         Return System.Text.Encoding.GetEncoding(51936)
+         Return System.Text.Encoding.GetEncoding(51932)
       End If
       If sjis > euc AndAlso sjis > utf8 Then
          Return System.Text.Encoding.GetEncoding(932)
@@ -564,14 +564,18 @@ Partial Public Class CommonXMLFileNORREZA
       Dim reader As XmlReader = Nothing
       Dim strVer As String = ""
       reader = XmlReader.Create(strFilePath)
-      reader.ReadToFollowing(C_TAB_MAIN)
-      reader.ReadToFollowing(C_TAB_BUSINESSINFO)
-      reader.ReadToFollowing(C_TAB_TOOLNAMEVERSIONID)
-      Dim arrIdentity As String() = Split(reader.GetAttribute(C_TAB_IDENTITY), "@")
-      If arrIdentity.Length > 1 Then
-         strVer = arrIdentity(1)
-      End If
-      Return strVer
+      Try
+         reader.ReadToFollowing(C_TAB_MAIN)
+         reader.ReadToFollowing(C_TAB_BUSINESSINFO)
+         reader.ReadToFollowing(C_TAB_TOOLNAMEVERSIONID)
+         Dim arrIdentity As String() = Split(reader.GetAttribute(C_TAB_IDENTITY), "@")
+         If arrIdentity.Length > 1 Then
+            strVer = arrIdentity(1)
+         End If
+         Return strVer
+      Finally
+         reader.Close()
+      End Try
    End Function
 
    ''' <summary>
