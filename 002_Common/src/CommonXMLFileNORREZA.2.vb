@@ -88,11 +88,13 @@ Partial Public Class CommonXMLFileNORREZA
 			'外部DTDの処理方法を指定する
 			xmlReaderSettingsOptionsTemp.DtdProcessing = DtdProcessing.Ignore
 			'xmldsig-core-schema.xsdを追加する
-			setData.Schemas.Add(Nothing, XmlReader.Create(CommonUtils.P_strDataPath & "xmldsig-core-schema.xsd", xmlReaderSettingsOptionsTemp))
+			Using xrdSchema As XmlReader = XmlReader.Create(CommonUtils.P_strDataPath & "xmldsig-core-schema.xsd", xmlReaderSettingsOptionsTemp)
+				setData.Schemas.Add(Nothing, xrdSchema)
+			End Using
 
 			setData.ValidationType = ValidationType.Schema
 			'オプションの設定
-			setData.ValidationFlags = XmlSchemaValidationFlags.ProcessInlineSchema & XmlSchemaValidationFlags.ReportValidationWarnings
+			setData.ValidationFlags = XmlSchemaValidationFlags.ProcessInlineSchema Or XmlSchemaValidationFlags.ReportValidationWarnings
 			'設定やイベントハンドラを追加（省略）
 			setData.IgnoreComments = True       'コメントを無視
 			setData.IgnoreWhitespace = True     '空白と空文字列無視
