@@ -369,13 +369,23 @@ Partial Public Class CommonXMLFileNORREZA
                                             rowEle.RoHS_Inapplicability = String.Empty
                                             rowEle.LR05_Inapplicability = String.Empty
                                             rowEle.LR07_Inapplicability = String.Empty
+                                            rowEle.LR05用途コード = String.Empty
+                                            rowEle.LR07用途コード = String.Empty
+                                            rowEle.EVL用途コード = String.Empty
+                                            rowEle.RoHS用途コード = String.Empty
+                                            rowEle.ELV選択条件区分 = 0
+                                            rowEle.ELV適用除外期間 = 0
+                                            rowEle.RoHS選択条件区分 = 0
+                                            rowEle.RoHS適用除外期間 = 0
 
                                             XmlList_Sub = newxmlList_substance.GetElementsByTagName(C_SUB_CLASS_030)
-                                            ' Cleared per substance. Together with the other two
-                                            ' flags they control the early exit from the
+                                            ' Cleared per substance. Together these four
+                                            ' flags control the early exit from the
                                             ' legal-entry loop below.
                                             blnNORREZA_004_Flag = False
                                             blnNORREZA_003_Flag = False
+                                            blnNORREZA_002_Flag = False
+                                            blnNORREZA_001_Flag = False
                                             strMat = String.Empty
                                             strMatCL = String.Empty
                                             ' strUseKey is rebuilt per substance. When the
