@@ -40,9 +40,8 @@ Partial Public Class CommonXMLFileNORREZA
         CommonLog.Loggers.Out().Info("funcblnJGPSSIConvert(String,struClientInfo,struPublisherInfo,DataTable,DataTable,String) start")
 
         Dim srReader As System.IO.StreamReader = Nothing
-        ' Fields are appended and never reset, so arr(0) is always the first field of the first
-        ' line read. The 100 header must be the first line for arr(1) to arr(8) to come from it
-        ' alone.
+        ' Fields are reset for each line read, so arr holds only the current line. Once the 100
+        ' header is found, arr(1) to arr(8) come from it alone.
         Dim arr As New ArrayList
         Dim arrReader As New List(Of String())
         Dim dtbRegulation As New CommonDataSet.RegulationDataTableDataTable
@@ -69,11 +68,11 @@ Partial Public Class CommonXMLFileNORREZA
             Do Until srReader.EndOfStream
                 ' 読み込んだものをタブによって分けて配列にする
                 ' 配列の中から条件に合う内容を取得し処理する
+                arr.Clear()
                 arr.AddRange(srReader.ReadLine().Split(ControlChars.Tab))
                 If 0 < arr.Count Then
-                    ' If the first line is not a 100 line, this never matches. Reading then
-                    ' continues to the end of the file, and the checks below see the fields of
-                    ' every line joined together.
+                    ' Lines before the 100 line are skipped. Reading stops at the 100 line, and
+                    ' the checks below see only its fields.
                     If C_LINECODE_100.Equals(arr(0)) Then
                         Exit Do
                     End If
