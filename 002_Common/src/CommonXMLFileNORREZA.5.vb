@@ -514,6 +514,10 @@ Partial Public Class CommonXMLFileNORREZA
         Finally
 
             'ログ出力
+            If sqlhelper Is Nothing = False Then
+                sqlhelper.subCloseDB()
+            End If
+
             CommonLog.Loggers.Out.Info("funcblnJGPSSIGetDetail(List(Of String()),struClientInfo,struPublisherInfo,DataTable,DataTable,String) end Return =" + CStr(blnResult))
         End Try
     End Function
