@@ -353,6 +353,10 @@ Partial Public Class CommonXMLFileNORREZA
                                         report_id = drTempUse(0)(C_USE_ID).ToString()
                                         Description = drTempUse(0)(C_DESCRIPTION).ToString()
                                         strJampDescription = drTempUse(0)(C_JAMP_DESCRIPTION).ToString()
+                                    Else
+                                        report_id = String.Empty
+                                        Description = String.Empty
+                                        strJampDescription = String.Empty
                                     End If
 
                                     newExemptions = xmlDoc.CreateElement(C_TAB_EXEMPTIONS, strUriSpace)
@@ -509,6 +513,10 @@ Partial Public Class CommonXMLFileNORREZA
                                         report_id = drTempUse(0)(C_USE_ID).ToString()
                                         Description = drTempUse(0)(C_DESCRIPTION).ToString()
                                         strJampDescription = drTempUse(0)(C_JAMP_DESCRIPTION).ToString()
+                                    Else
+                                        report_id = String.Empty
+                                        Description = String.Empty
+                                        strJampDescription = String.Empty
                                     End If
 
                                     newExemptions = xmlDoc.CreateElement(C_TAB_EXEMPTIONS, strUriSpace)
