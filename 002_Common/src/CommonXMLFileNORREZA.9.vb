@@ -176,6 +176,10 @@ Partial Public Class CommonXMLFileNORREZA
                                         strStandardno = dtrUseListSelect(0).Item(C_USE_ID).ToString
                                         strUseName = dtrUseListSelect(0).Item(C_DESCRIPTION).ToString
                                         strUSE_DISCRIPITON_E = dtrUseListSelect(0).Item(C_JAMP_DESCRIPTION).ToString
+                                    Else
+                                        strStandardno = String.Empty
+                                        strUseName = String.Empty
+                                        strUSE_DISCRIPITON_E = String.Empty
                                     End If
                                     ' Each use code gets its own exemptions wrapper. The wrapper
                                     ' holds one exemption (ID and description) and one uniqueID
@@ -297,6 +301,10 @@ Partial Public Class CommonXMLFileNORREZA
                                         strStandardno = dtrUseListSelect(0).Item(C_USE_ID).ToString
                                         strUseName = dtrUseListSelect(0).Item(C_DESCRIPTION).ToString
                                         strUSE_DISCRIPITON_E = dtrUseListSelect(0).Item(C_JAMP_DESCRIPTION).ToString
+                                    Else
+                                        strStandardno = String.Empty
+                                        strUseName = String.Empty
+                                        strUSE_DISCRIPITON_E = String.Empty
                                     End If
 
                                     wtWriter.WriteStartElement(C_TAB_EXEMPTIONS)
@@ -438,9 +446,9 @@ Partial Public Class CommonXMLFileNORREZA
 
             ' Existing parts are removed first so that the rebuilt set replaces them instead of
             ' adding to them.
-            For Each xmlNodeProductPart As XmlNode In xmlNodeProductPartList
+            For i As Integer = xmlNodeProductPartList.Count - 1 To 0 Step -1
                 '削除
-                xmlElementProduct.RemoveChild(xmlNodeProductPart)
+                xmlElementProduct.RemoveChild(xmlNodeProductPartList(i))
             Next
 
             'Product情報を設定する
@@ -736,7 +744,7 @@ Partial Public Class CommonXMLFileNORREZA
             strModeValue = reader.GetAttribute(C_TAB_MODE)
             ' A distribute mode or a blank mode means requester fields cannot be edited ("0").
             ' Request-reply allows editing ("1"). Any other mode keeps the default from subNew.
-            If C_FLG_DISTRIBUTE.Equals(strModeValue) OrElse String.IsNullOrEmpty(strModeValue.Trim()) Then
+            If C_FLG_DISTRIBUTE.Equals(strModeValue) OrElse String.IsNullOrWhiteSpace(strModeValue) Then
                 '0:依頼者情報　入力不可
                 struBaseDataRet.依頼者情報入力フラグ = "0"
 
