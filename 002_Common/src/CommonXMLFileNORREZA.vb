@@ -1012,7 +1012,7 @@ Partial Public Class CommonXMLFileNORREZA
     Private Const C_DBT As String = "DBT"
 
 
-    Private Const C_DOT As String = "PFOS"
+    Private Const C_DOT As String = "DOT"
 
 
     ''' <summary>
