@@ -162,7 +162,6 @@ Partial Public Class A_BasicInfo
             'システムフォーマットをログに記録する
             Loggers.Out().Info("起動システム日付フォーマット：" & (CultureInfo.CurrentUICulture.DateTimeFormat.ShortDatePattern))
 
-            '20765 add start
             Dim StrDtmOraYear As String = dtmOracle.ToString("yyyy")
             ' The "yyyy" format follows the current culture's calendar, so a non-Gregorian
             ' calendar can give a year below C_AD_YEAR and trip the check below.
@@ -187,7 +186,6 @@ Partial Public Class A_BasicInfo
                 Process.GetProcessById(id1).Kill()
             End If
 
-            '20765 add end
 
             Dim path1 As String = Directory.GetCurrentDirectory()
             Loggers.Out().Info(path1)
@@ -235,9 +233,7 @@ Partial Public Class A_BasicInfo
 
             P_SubSetControlFont(Me)
 
-            ' 20960 add start
             CType(Me.BasicSpread_Sheet.Columns(9).CellType, FarPoint.Win.Spread.CellType.ComboBoxCellType).Items(0) = language.funcstrTranslatestr(Me.Name, "lbl_Com_Entries", "")
-            ' 20960 add end
 
             '本体
             subGetIra(False)
@@ -274,13 +270,11 @@ Partial Public Class A_BasicInfo
 
             P_SubSetControlFont(Me)
 
-            ' 20960 add start
             comboCellTypeReportingUnit.Items(0) = language.funcstrTranslatestr(Me.Name, "lbl_Com_Entries", "")
             ' The English path assigns comboCellTypeReportingUnit to column 9 and resets centre
             ' alignment, unlike the Japanese path, which edits the existing cell type in place.
             Me.BasicSpread_Sheet.Columns(9).CellType = comboCellTypeReportingUnit
             Me.BasicSpread_Sheet.Columns(9).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
-            ' 20960 add end
 
             '本体
             subGetIra(False)

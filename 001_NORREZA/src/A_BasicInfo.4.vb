@@ -30,8 +30,6 @@ Partial Public Class A_BasicInfo
 
 #Region "変数宣言"
 
-    'NORREZA21A-004, VUA1-04 add start
-    'NORREZA21A-004, VUA1-04 add end
 #End Region
 
 #Region "コントロール"
@@ -169,12 +167,10 @@ Partial Public Class A_BasicInfo
                         CommonUtils.P_SubSetErrorColor(BasicSpread_Sheet, intLoop, 2, False)
                     End If
 
-                    'NORREZA21A-095 add start
                     If Not CommonUtils.P_FuncCheckDabbuluAllHalf(BasicSpread_Sheet.Cells(intLoop, 2).Value) Then
                         CommonUtils.P_SubSetMsg("AE00194", Me.strFormName, (intLoop + 1).ToString(), BasicSpread_Sheet.ColumnHeader.Cells(1, 2).Text, CheckDataTable)
                         CommonUtils.P_SubSetErrorColor(BasicSpread_Sheet, intLoop, 2, False)
                     End If
-                    'NORREZA21A-095 add end
                 End If
             Next
 
@@ -214,12 +210,10 @@ Partial Public Class A_BasicInfo
             'ファイル名：参照番号（セット）
             Dim strSaveFromFullFileNm As String = Common.CommonFileIo.funcStrSaveDialog(ComCConstNORREZA.C_SAVE_PATH, strFileName & C_SHAI, String.Empty, "*.shai|*.shai")
 
-            'NORREZA21A-123 update start
             If String.IsNullOrEmpty(strSaveFromFullFileNm) Then
                 ' An empty path from the dialog ends the save before any row status changes.
                 Exit Sub
             End If
-            'NORREZA21A-123 update end
 
             Dim struBaseInfo As struBaseInfo
             struBaseInfo = New struBaseInfo
@@ -227,14 +221,12 @@ Partial Public Class A_BasicInfo
             struBaseInfo.言語フラグ = CommonUtils.P_strLanName
 
             '基本情報
-            'NORREZA21A-093(add) Start ------------------------------------------
             ''依頼者情報入力フラグ
             If Me.chk_ClientInfoInputted.Checked Then
                 struBaseInfo.依頼者情報入力フラグ = "1"
             Else
                 struBaseInfo.依頼者情報入力フラグ = "0"
             End If
-            'NORREZA21A-093(add) End--------------------------------------------
 
             '公開担当者情報をSet
             Dim struPublishInfo As struPublisherInfo
@@ -254,17 +246,14 @@ Partial Public Class A_BasicInfo
             Call subSetClientXML(struClientInfo)
 
             Dim strEff As String = String.Empty
-            'NORREZA21A-091 add start
             Dim structProductInfo As CommonDataSet.ProductDataTableDataTable
             Dim structProductInfoRow As CommonDataSet.ProductDataTableRow
             Dim strProuductFullNm As String
 
             Dim strTempFullNm As String
-            'NORREZA21A-091 add end
 
             Dim intRowIdx As Integer
             For intRowIdx = 0 To BasicSpread_Sheet.RowCount - 1
-                'NORREZA21A-091 add start
 
                 If CBool(BasicSpread_Sheet.Cells(intRowIdx, c_intCol_CheckData_0).Value) Then
                     ' A new product table and row for each selected row, so nothing carries
@@ -288,7 +277,6 @@ Partial Public Class A_BasicInfo
                     BasicSpread_Sheet.Cells(intRowIdx, c_intCol_RFStatus_27).Value = c_strRFSTATUS_2
                     subSetProductXML(structProductInfoRow, intRowIdx)
 
-                    'NORREZA21A-091 add end
                     If String.IsNullOrEmpty(strTempFullNm) Then
 
                         strTempFullNm = IO.Path.Combine(ComCConstNORREZA.P_strTempPath, strFileName)
@@ -301,7 +289,6 @@ Partial Public Class A_BasicInfo
                             BasicSpread_Sheet.Cells(intRowIdx, c_intCol_TempFullNm_21).Value = strTempFullNm
                         End If
 
-                        'NORREZA21A-102 update start
                         If Not funcblnWriteXml(strTempFullNm, struBaseInfo, struClientInfo, struConfirmInfo, _
                                                struPublishInfo, structProductInfoRow, Nothing, Nothing, strEff) Then
                             ' A failed write stops the whole save. Rows handled earlier keep
@@ -310,7 +297,6 @@ Partial Public Class A_BasicInfo
                             CommonUtils.P_FuncMsgDisp(strEff)
                             Exit Sub
                         End If
-                        'NORREZA21A-102 update end
 
                     Else
                         '基本情報
@@ -488,7 +474,6 @@ Partial Public Class A_BasicInfo
                     Exit Sub
                 End If
 
-                'NORREZA21A-198 add start
                 If c_STR_ZERO.Equals(Me.strIniData) AndAlso c_STR_ONE.Equals(ProductDataTable.取込XMLステータス) _
                     AndAlso Not funcblnSchemaCheck(strOpenFullFileNm) Then
                     ' The schema check runs only when strIniData equals c_STR_ZERO and the
@@ -497,7 +482,6 @@ Partial Public Class A_BasicInfo
                     CommonUtils.P_FuncMsgDisp("AE00233")
                     Exit Sub
                 End If
-                'NORREZA21A-198 add end
 
                 If funcVerChk(ProductDataTable.統合バージョン, strVer) = 1 Then
                     ' A result of 1 from funcVerChk against strVer rejects the file. Every
@@ -531,12 +515,9 @@ Partial Public Class A_BasicInfo
                 '公開者・確認者
                 Call subSetPublishFromXML(struPublisherInfo)
                 Call subSetAuthorizerFromXML(struConfirmerInfo)
-                'NORREZA21A-106 add start
                 Call subSetClientFromXML(struClientInfo)
-                'NORREZA21A-106 add end
 
                 Call subSetProductFromXML(ProductDataTable, 0, True)
-                'NORREZA21A-091 add start for Rowのフルファイルパス
                 Dim strExcelProductNm As String = BasicSpread_Sheet.Cells(0, c_intCol_ProductNm_4).Value
                 Dim strTempFileName As String = CommonUtils.P_StrRealTempFileNm(CommonUtils.P_StrProductAfterNm(strExcelProductNm), 1)
 
@@ -546,7 +527,6 @@ Partial Public Class A_BasicInfo
                 ' not the file the user opened.
                 comFileIo.funcCopyFile(strOpenFullFileNm, strTempFullNm)
                 BasicSpread_Sheet.Cells(0, c_intCol_TempFullNm_21).Value = strTempFullNm
-                'NORREZA21A-091 add end
             Else
                 '/*********************************TempPathのファイル削除*********************************************/
                 '/*TempPathのファイル削除*/
@@ -581,14 +561,10 @@ Partial Public Class A_BasicInfo
                 '/*chemSHERPA読み出し*/
                 '/**********************************************************************************************/
 
-                'NORREZA20A-027 add start
                 Dim intRowCount As Integer = 0
-                'NORREZA20A-027 add end 
 
-                'NORREZA21A-091 add start for Rowのフルファイルパス
                 Dim strExcelProductNm As String
                 Dim strTempFileName As String
-                'NORREZA21A-091 add end
 
                 For Each strFile As String In Directory.GetFiles(strExtractFolder).OrderBy(Function(f) f)
                     ' The first pass only validates. Every file must read, pass the schema
@@ -600,13 +576,11 @@ Partial Public Class A_BasicInfo
                         Exit Sub
                     End If
 
-                    'NORREZA21A-198 add start
                     If c_STR_ZERO.Equals(Me.strIniData) AndAlso c_STR_ONE.Equals(ProductDataTable.取込XMLステータス) _
                         AndAlso Not funcblnSchemaCheck(strFile) Then
                         CommonUtils.P_FuncMsgDisp("AE00233")
                         Exit Sub
                     End If
-                    'NORREZA21A-198 add end
 
                     If funcVerChk(ProductDataTable.統合バージョン, strVer) = 1 Then
                         CommonUtils.P_FuncMsgDisp("AE00046")
@@ -658,9 +632,7 @@ Partial Public Class A_BasicInfo
                     '公開者・確認者
                     Call subSetPublishFromXML(struPublisherInfo)
                     Call subSetAuthorizerFromXML(struConfirmerInfo)
-                    'NORREZA21A-106 add start
                     Call subSetClientFromXML(struClientInfo)
-                    'NORREZA21A-106 add end
 
                     Call subSetProductFromXML(ProductDataTable, intRowCount, True)
                     ' After this increment intRowCount is 1-based. It is the row number in
@@ -669,7 +641,6 @@ Partial Public Class A_BasicInfo
                     intRowCount = intRowCount + 1
 
                     'コピー
-                    'NORREZA21A-091 add start
                     strExcelProductNm = BasicSpread_Sheet.Cells(intRowCount - 1, c_intCol_ProductNm_4).Value
 
                     'Temp のファイル名はExcel Rowの４Col(製品名XMLから読む) +Excel Row数　重ねることを避ける
@@ -680,7 +651,6 @@ Partial Public Class A_BasicInfo
                     'Excel RowのTemp path + ファイル名
                     BasicSpread_Sheet.Cells(intRowCount - 1, c_intCol_TempFullNm_21).Value = IO.Path.Combine(ComCConstNORREZA.P_strTempPath, strTempFileName)
 
-                    'NORREZA21A-091 add end
 
                     '/*********************************checkData*******************************************/
 
@@ -965,9 +935,7 @@ Partial Public Class A_BasicInfo
             ' hard-coded version, not strVer.
             aCompounding = New A_Compounding
             aCompounding.P_dtbArea = dtbAreaChk
-            'NORREZA21A-003 add start
             aCompounding.P_strVer = strHardCodingVer
-            'NORREZA21A-003 add end
 
             Call setFromSize()
             ' The main form hides and becomes owner of the compounding screen, which is kept

@@ -720,13 +720,11 @@ Partial Public Class A_BasicInfo
                 CommonUtils.P_SubSetErrorColor(BasicSpread_Sheet, i, 20, False)
             End If
 
-            'issue1195 取込限定機能 S
             'ツールバージョンID 対象XMLの code space に空白や、chemSHERPA-Aの文字列がない場合、エラーメッセージを出力
             If (String.IsNullOrEmpty(struBaseInfo.ツールバージョンID) OrElse struBaseInfo.ツールバージョンID.Length < 12 OrElse struBaseInfo.ツールバージョンID.Substring(0, 12) <> "chemSHERPA-A") Then
                 CommonUtils.P_SubSetMsg("AW00005", strFormName, (i + 1).ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 20).Text, dta)
                 CommonUtils.P_SubSetErrorColor(BasicSpread_Sheet, i, 20, False)
             End If
-            'issue1195 取込限定機能 E
 
             'エラー画面開く
             If dta.Rows.Count > 0 Then

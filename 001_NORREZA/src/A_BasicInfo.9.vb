@@ -5,9 +5,7 @@ Imports Common
 Partial Public Class A_BasicInfo
     Inherits System.Windows.Forms.Form
 
-    '2015/03/11 #3332 【コード修正】 START
     'IRA定数
-    '2015/03/11 #3332 【コード修正】 END
 
     '言語切替クラス
     'SQLiteクラス
@@ -158,7 +156,6 @@ Partial Public Class A_BasicInfo
                 Next
             End If
 
-            '2015/03/11 #3332 【コード修正】 START
             chk_P_Eria_1.Visible = False
             ' All twelve boxes are hidden and cleared on every call, so pairs without a row stay
             ' hidden and blank. For example, with four areas pairs 5 and 6 stay hidden.
@@ -272,7 +269,6 @@ Partial Public Class A_BasicInfo
                         chk_P_Eria_6.Text = dtbAreaDB.Rows(i)(3).ToString
                         chk_C_Eria_6.Text = dtbAreaDB.Rows(i)(3).ToString
                     End If
-                    '2015/03/11 #3332 【コード修正】 END
                 End If
             Next
 

@@ -864,7 +864,6 @@ Partial Public Class A_Regulation
                                     If rowDetials.Length > 0 Then
                                         '含有量重量に変更する
                                         newRow(cstrCONTENT) = dblContentIngredient
-                                        '<!-- for bug#1260 start-->
                                         If dblTotalMassUnit <> 0 Then
                                             ' Rate per component, in percent: the substance mass
                                             ' in one unit of the component, without counts, over
@@ -873,7 +872,6 @@ Partial Public Class A_Regulation
                                             dblContentRate = (dblContentMass / dblTotalMassUnit) * 100
                                         End If
                                         newRow("MaxContent") = dblContentRate
-                                        '<!-- for bug#1260 end-->
                                         For j As Integer = 0 To useCodeTable.Rows.Count - 1
 
                                             If String.IsNullOrEmpty(strUSERCODE) Then

@@ -384,7 +384,7 @@ Partial Public Class A_RoHsInapplicability
             End If
             ' The ListView index is used directly as a row index into dtbMaePara, so the list
             ' items must stay in the same order as that table's rows.
-            Dim intRowIndex As Integer = ListView1.SelectedItems(0).Index  ''ADD 20170501 #29217
+            Dim intRowIndex As Integer = ListView1.SelectedItems(0).Index
 
             If intRowIndex < 0 Then
                 CommonUtils.P_FuncMsgDisp("AE00061", 0, "")
@@ -447,12 +447,10 @@ Partial Public Class A_RoHsInapplicability
             ' point.
             Me.Close()
 
-            ''<--ADD 20170508 #29502
             Dim drNew As CommonDataSet.ApplicationListDataTableRow = Me.dtbMaePara.NewApplicationListDataTableRow
             drNew.表示記号 = String.Empty
             CType(Owner, A_IngredientInfo).subSeteRoHsInapplicabilityFromIAF(String.Empty, drNew, 0, 0, 0)
             Me.ListView1.Clear()
-            ''-->ADD 20170508 #29502
 
         Catch ex As Exception
             CommonLog.Loggers.Out().Error(ex.ToString)

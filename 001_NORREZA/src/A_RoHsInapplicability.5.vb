@@ -41,12 +41,10 @@ Partial Public Class A_RoHsInapplicability
 
             '判定露開始
             RemoveHandler ListView1.SelectedIndexChanged, AddressOf subListView1SelectIndexChange
-            '2013-05-09 Ⅰ-3.【PG】一覧 START (GUI班モジュール)
             '物質検索押下の場合、一覧のフィルタ処理を行う
             dtbPara = New CommonDataSet.ApplicationListDataTableDataTable
             Dim dtbParaBKWithData As CommonDataSet.ApplicationListDataTableDataTable
             dtbParaBKWithData = New CommonDataSet.ApplicationListDataTableDataTable
-            '2013-05-09 Ⅰ-3.【PG】一覧 E N D (GUI班モジュール)
             intSelectRNum = -1
             ' The index of the old selection is saved before the list is cleared.
             ' subMaeKatuSet reads it, and -1 means nothing was selected.
@@ -167,7 +165,6 @@ Partial Public Class A_RoHsInapplicability
                     ' quoted string in the Select expression. For example, O'Neil becomes
                     ' O''Neil.
                     Dim strSearchKey As String = txt_SearchKey.Text
-                    '2012-07-18 Ⅰ-4.ワイルドカード、BLANK対策 START
                     strSearchKey = strSearchKey.Replace("'", "''")
                     ' Each [ and ] in the key is bracketed so that it matches literally.
                     strSearchKey = System.Text.RegularExpressions.Regex.Replace(strSearchKey, "[\[\]]", "[$0]")
@@ -189,7 +186,6 @@ Partial Public Class A_RoHsInapplicability
                         ' display string.
                         drSearch = dtbPara.Select("LANGUAGEFLAG LIKE '%" & strSearchKey & "%'", C_DISPLAY_STRING)
                     End If
-                    '2012-07-18 Ⅰ-4.ワイルドカード、BLANK対策 END
                     dtbPara = New CommonDataSet.ApplicationListDataTableDataTable
                     For no As Integer = 0 To drSearch.Count - 1
                         dtbPara.Rows.Add(drSearch(no).ItemArray)
@@ -299,7 +295,6 @@ Partial Public Class A_RoHsInapplicability
                     End If
                     Dim drSearch As DataRow()
                     Dim strSearchKey As String = txt_SearchKey.Text
-                    '2012-07-18 Ⅰ-4.ワイルドカード、BLANK対策 START
                     strSearchKey = strSearchKey.Replace("'", "''")
                     strSearchKey = System.Text.RegularExpressions.Regex.Replace(strSearchKey, "[\[\]]", "[$0]")
                     If "%".Equals(strSearchKey) OrElse "*".Equals(strSearchKey) Then
@@ -311,14 +306,12 @@ Partial Public Class A_RoHsInapplicability
                     Else
                         drSearch = dtbPara.Select("LANGUAGEFLAG LIKE '%" & strSearchKey & "%'", C_DISPLAY_STRING)
                     End If
-                    '2012-07-18 Ⅰ-4.ワイルドカード、BLANK対策 END
                     dtbPara = New CommonDataSet.ApplicationListDataTableDataTable
                     For i2 As Integer = 0 To drSearch.Count - 1
                         dtbPara.Rows.Add(drSearch(i2).ItemArray)
                     Next
                 End If
             End If
-            '2013-12-24 I.3_判定露出力の並び順を変更する START
             'ListView物質リスト表示
             ListView1.Items.Clear()
             ' dtbMaePara keeps every filtered row, including the No Exemption and
@@ -366,7 +359,6 @@ Partial Public Class A_RoHsInapplicability
                 ListView1.Items.Add(lvi)
 
             Next
-            '2013-12-24 I.3_判定露出力の並び順を変更する END
             If Not ListView1.Items.Count = 0 Then
                 ListView1.Items(0).Selected = True
                 ListView1.Focus()

@@ -1137,12 +1137,9 @@ Public Class ComCConstNORREZA
     Public Const C_UNIT_G As String = "g"
     '2018/03/23 ADD END
 
-    '#1344　補正対応_No49　2017/7/4 ADD　START
     Public Const C_NUMBER_FORMAT As String = "0.####"
-    '#1344　補正対応_No49　2017/7/4 ADD　End
 
     '2019/8/22 ADD START
-    '#2061対応
     Public Enum enmDateType As Integer
         ''' <summary>
         ''' Each member has an explicit number, so adding a member or reordering them does not

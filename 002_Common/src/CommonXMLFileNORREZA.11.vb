@@ -309,7 +309,6 @@ Partial Public Class CommonXMLFileNORREZA
                                 'check the material name  
                                 drwMatLst = tblMatList.Select("MATERIAL_ID ='" & strMatID.Replace("'", "''") & "'")
                                 If drwMatLst.Length > 0 Then
-                                    '20170428 #10527 Material Name -- START
                                     If CommonUtils.P_strLanName.Equals("Chinese") Then
                                         strMatName = drwMatLst(0).Item(C_MATERIAL_NMC).ToString
                                     ElseIf CommonUtils.P_strLanName.Equals("Japanese") Then
@@ -317,13 +316,11 @@ Partial Public Class CommonXMLFileNORREZA
                                     ElseIf CommonUtils.P_strLanName.Equals("English") Then
                                         strMatName = drwMatLst(0).Item(C_MATERIAL_NME).ToString
                                     End If
-                                    '20170428 #10527 Material Name -- END
                                 End If
 
                                 'check the class name  
                                 drwMatLst = tblMatList.Select("CLASS_ID = '" & strClassCode.Replace("'", "''") & "'")
                                 If drwMatLst.Length > 0 Then
-                                    '20170428 #10527 Material Name -- START
                                     If CommonUtils.P_strLanName.Equals("Chinese") Then
                                         strClassID = drwMatLst(0).Item(C_CLASS_SYMBOL_C).ToString
                                     ElseIf CommonUtils.P_strLanName.Equals("Japanese") Then
@@ -331,7 +328,6 @@ Partial Public Class CommonXMLFileNORREZA
                                     ElseIf CommonUtils.P_strLanName.Equals("English") Then
                                         strClassID = drwMatLst(0).Item(C_CLASS_SYMBOL_E).ToString
                                     End If
-                                    '20170428 #10527 Material Name -- END
                                 End If
                             End If
 
@@ -340,7 +336,7 @@ Partial Public Class CommonXMLFileNORREZA
                             .材質名称 = strClassID
                             '2.IEC_MATERIAL_ID対応
                             .材質用途 = strMatName
-                            '20170228 #58923 材質質量の単位処理
+                            '材質質量の単位処理
                             subMass = xndeSubMaterial.SelectNodes("ns:Mass", xdsmanager)(0)
 
                             .材質質量 = CommonUtils.convertDecimalNumber(subMass.Attributes(C_TAB_MASSVALUE).Value, 1)
@@ -623,13 +619,11 @@ Partial Public Class CommonXMLFileNORREZA
 
                                                         .RoHS_Inapplicability = drwMatLst(0).Item(C_DISPLAY_STRING).ToString  '用途
                                                         .RoHS用途コード = strExcepDescription
-                                                        '20170126 #57617の調査と対応 -- START
                                                         If C_ROHS_CATEGORY_ALL.Equals(CStr(drwMatLst(0).Item(C_CATEGORY))) Then
                                                             .RoHS全カテゴリー = 1
                                                         ElseIf C_ROHS_CATEGORY_89.Equals(CStr(drwMatLst(0).Item(C_CATEGORY))) Then
                                                             .RoHS全カテゴリー = 2
                                                         End If
-                                                        '20170126 #57617の調査と対応 -- END
                                                     ElseIf CommonUtils.P_strRegulation_Type_05.Equals(drwMatLst(0).Item(C_REGULATION_ID)) Then
 
                                                         .LR05_Inapplicability = drwMatLst(0).Item(C_DISPLAY_STRING).ToString  '用途
@@ -724,24 +718,13 @@ Partial Public Class CommonXMLFileNORREZA
 #Region "定数"
 
 
-    '2017/05/08 #10010 Data Version -- Start
-    '2017/05/08 #10010 Data Version -- End
-
-    '20170428 #10527 Material Name -- START
-    '20170428 #10527 Material Name -- END
 
 
-    '20170126 #57617の調査と対応 -- START
-    '20170126 #57617の調査と対応 -- END
+
 
 
     ''2017/05/08 変数定数化
-    ''2017/05/08 #10010 Data Version
 
-    '20170428 #10527 Material Name -- START
-    '20170428 #10527 Material Name -- END
-    '20170126 #57617の調査と対応 -- START
-    '20170126 #57617の調査と対応 -- END
 #End Region
 
 End Class
