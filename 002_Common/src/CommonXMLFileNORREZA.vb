@@ -383,8 +383,8 @@ Partial Public Class CommonXMLFileNORREZA
     Private Const C_CONNM_SUB_CONTENT As String = "txt_Content"    '含有量閾値基準
 
     '非該当法規
-    Private Const C_CONNM_LR03 As String = "txt_LR03_Inapplicability"    '非該当法規理由EU RoHS 規定 (2011/65/EU)
-    Private Const C_CONNM_LR04 As String = "txt_LR04_Inapplicability"    '非該当法規理由EU ELV 規定 (2000/53/EC)
+    Private Const C_CONNM_LR03 As String = "txt_LR03_Inapplicability"    '非該当法規理由EU ELV 規定 (2000/53/EC)
+    Private Const C_CONNM_LR04 As String = "txt_LR04_Inapplicability"    '非該当法規理由EU RoHS 規定 (2011/65/EU)
     Private Const C_CONNM_LR05 As String = "txt_LR05_Inapplicability"    '非該当法規理由規定 (REGULATION EU No.2019/1021)
     Private Const C_CONNM_LR07 As String = "txt_LR07_Inapplicability"    '非該当法規理由規定  (REGULATION EC No 1907/2006)
 
