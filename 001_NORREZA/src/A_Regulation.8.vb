@@ -183,11 +183,10 @@ Partial Public Class A_Regulation
             End With
 
             sqlite.subExecuteDataTable(strSQLBuf.ToString(), parameterArray, areaSubstanceDataTable)
-            sqlite.subCloseDB()
         Catch ex As Exception
-            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             Throw ex
         Finally
+            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             'ログ出力
             Loggers.Out.Info("subGetAreaSubstance() end")
         End Try
@@ -222,11 +221,10 @@ Partial Public Class A_Regulation
             End With
 
             sqlite.subExecuteDataTable(strSQLBuf.ToString(), parameterArray, mdtbAreaReguration)
-            sqlite.subCloseDB()
         Catch ex As Exception
-            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             Throw ex
         Finally
+            If sqlite IsNot Nothing Then sqlite.subCloseDB()
             'ログ出力
             Loggers.Out.Info("subGetAreaReguration() end")
         End Try

@@ -232,14 +232,14 @@ Public Class CommonExcel
                 j = 0
                 i = i + 1
             Next
-            If Not blnFromrtFlg AndAlso intDtRow > 0 AndAlso intDtColumn > 0 Then
-                ' The start row is pasted over the whole target before the values are written.
-                ' xlPasteAll also pastes the start row's values, so reversing the order would
-                ' overwrite the data.
-                wsSheet.Range(strStartPostion).Resize(1, intDtColumn).Copy()
-                wsSheet.Range(strStartPostion).Resize(intDtRow, intDtColumn).PasteSpecial(Excel.XlPasteType.xlPasteAll, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone, Type.Missing, Type.Missing)
-            End If
             If intDtRow > 0 AndAlso intDtColumn > 0 Then
+                If Not blnFromrtFlg Then
+                    ' The start row is pasted over the whole target before the values are written.
+                    ' xlPasteAll also pastes the start row's values, so reversing the order would
+                    ' overwrite the data.
+                    wsSheet.Range(strStartPostion).Resize(1, intDtColumn).Copy()
+                    wsSheet.Range(strStartPostion).Resize(intDtRow, intDtColumn).PasteSpecial(Excel.XlPasteType.xlPasteAll, Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone, Type.Missing, Type.Missing)
+                End If
                 wsSheet.Range(strStartPostion).Resize(intDtRow, intDtColumn).Value = dtTemp
             End If
             '罫線
