@@ -191,7 +191,8 @@ Public Class MainScreenFileTests
 
         Dim main = ShownMainScreen()
         Using d As New Dialogs(DialogResult.OK, jgp, DialogResult.OK, DialogResult.OK)
-            Click(main, "mem_AddJGPSSIScheme")
+            ' The conversion closes every database connection it opens.
+            Assert.Equal(0, ConnectionsLeftOpen(Sub() Click(main, "mem_AddJGPSSIScheme")))
             Assert.Contains(Msg("AI00011"), d.Messages)
         End Using
         Assert.Equal({"J-501", "J-502"}, ProductNos(main))

@@ -336,7 +336,8 @@ Public Class RegulationTests
         Dim reg = OpenRegulation(main, 1)
         Judge(reg, 0, "N")
         Grid(reg).Cells(2, 15).Value = "checked"
-        BackToMain(reg)
+        ' Saving the regulations closes every database connection it opens.
+        Assert.Equal(0, ConnectionsLeftOpen(Sub() BackToMain(reg)))
         Assert.Equal({"2", "IEC 62474", reg.P_strXMLpath}, {24, 19, 21}.Select(Function(c) MainSheet().Cells(0, c).Text).ToArray())
 
         reg = OpenRegulation(main)

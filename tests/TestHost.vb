@@ -207,6 +207,23 @@ Public Module TestHost
         Directory.CreateDirectory(folder)
         Return folder
     End Function
+
+    ''' <summary>The number of database connections that work opens and leaves open.</summary>
+    Public Function ConnectionsLeftOpen(work As Action) As Integer
+        Dim open As New HashSet(Of Object)
+        Dim watch As System.Data.SQLite.SQLiteConnectionEventHandler =
+            Sub(sender, e)
+                If e.EventType = System.Data.SQLite.SQLiteConnectionEventType.Opened Then open.Add(sender)
+                If e.EventType = System.Data.SQLite.SQLiteConnectionEventType.Closed Then open.Remove(sender)
+            End Sub
+        AddHandler System.Data.SQLite.SQLiteConnection.Changed, watch
+        Try
+            work()
+        Finally
+            RemoveHandler System.Data.SQLite.SQLiteConnection.Changed, watch
+        End Try
+        Return open.Count
+    End Function
 End Module
 
 ''' <summary>

@@ -93,7 +93,7 @@ Partial Public Class CommonXMLFileNORREZA
         drSetAreaInfo = dtbJGPSSITempData.NewRegulationDataTableRow
 
         ' When intIdx is 0, nothing is converted and the method returns True. The database is
-        ' still opened.
+        ' still opened and then closed.
         If (intIdx <> 0) Then
             ''''''''''''''''''''''''''''''''''''''' start 2014/10/16 iPad機能改善(通信量削減) ADD ''''''''''''''''''''''''''''''''''''''''''''''
             '' 初回のみタブ用中位レベルテーブルを取得する
@@ -103,6 +103,7 @@ Partial Public Class CommonXMLFileNORREZA
                 ''更新データ（タブ用中位レベル）が存在しない場合、エラー
                 If dtbCase.Rows.Count <= 0 Then
                     strMsg = "AE10007"
+                    dbhelper.subCloseDB()
                     Return False
                 End If
             End If
@@ -143,6 +144,7 @@ Partial Public Class CommonXMLFileNORREZA
                                     ''更新データ（タブ用中位レベル）が存在しない場合、エラー
                                     If dtbTempAreaSubstance.Rows.Count <= 0 Then
                                         strMsg = "AE10007"
+                                        dbhelper.subCloseDB()
                                         Return False
                                     End If
                                 End If
@@ -219,6 +221,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                                         ''マスタが存在しない場合エラー
                                                                         If dtbUseList.Rows.Count <= 0 Then
                                                                             strMsg = "AE10007"
+                                                                            dbhelper.subCloseDB()
                                                                             Return False
                                                                         End If
                                                                     End If
@@ -237,6 +240,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                                         ''マスタが存在しない場合エラー
                                                                         If dtbTempRegulation.Rows.Count <= 0 Then
                                                                             strMsg = "AE10007"
+                                                                            dbhelper.subCloseDB()
                                                                             Return False
                                                                         End If
                                                                     End If
@@ -339,6 +343,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                             ''マスタが存在しない場合エラー
                                                             If dtbUseList.Rows.Count <= 0 Then
                                                                 strMsg = "AE10007"
+                                                                dbhelper.subCloseDB()
                                                                 Return False
                                                             End If
                                                         End If
@@ -357,6 +362,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                             ''マスタが存在しない場合エラー
                                                             If dtbTempRegulation.Rows.Count <= 0 Then
                                                                 strMsg = "AE10007"
+                                                                dbhelper.subCloseDB()
                                                                 Return False
                                                             End If
                                                         End If
@@ -478,6 +484,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                         ''マスタが存在しない場合エラー
                                                         If dtbUseList.Rows.Count <= 0 Then
                                                             strMsg = "AE10007"
+                                                            dbhelper.subCloseDB()
                                                             Return False
                                                         End If
                                                     End If
@@ -496,6 +503,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                         ''マスタが存在しない場合エラー
                                                         If dtbTempRegulation.Rows.Count <= 0 Then
                                                             strMsg = "AE10007"
+                                                            dbhelper.subCloseDB()
                                                             Return False
                                                         End If
                                                     End If
@@ -601,6 +609,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                     ''マスタが存在しない場合エラー
                                                     If dtbUseList.Rows.Count <= 0 Then
                                                         strMsg = "AE10007"
+                                                        dbhelper.subCloseDB()
                                                         Return False
                                                     End If
                                                 End If
@@ -619,6 +628,7 @@ Partial Public Class CommonXMLFileNORREZA
                                                     ''マスタが存在しない場合エラー
                                                     If dtbTempRegulation.Rows.Count <= 0 Then
                                                         strMsg = "AE10007"
+                                                        dbhelper.subCloseDB()
                                                         Return False
                                                     End If
                                                 End If
@@ -762,6 +772,7 @@ Partial Public Class CommonXMLFileNORREZA
                                        (dtbProductData.Rows.Count + 1), strMsg) Then
 
                 '' phase3
+                dbhelper.subCloseDB()
                 Return False
             End If
 
@@ -779,6 +790,7 @@ Partial Public Class CommonXMLFileNORREZA
             dtbErrWork.Clear()
 
         End If
+        dbhelper.subCloseDB()
         Return True
     End Function
 

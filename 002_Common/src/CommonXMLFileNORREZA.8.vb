@@ -635,6 +635,9 @@ Partial Public Class CommonXMLFileNORREZA
                 sw.Close()
                 sw.Dispose()
             End If
+            If dbHelper IsNot Nothing Then
+                dbHelper.subCloseDB()
+            End If
             CommonLog.Loggers.Out.Info("funcblnSetRegulationInfo(String,DataTable,String) end" & " Return =" & blnRet)
         End Try
 
