@@ -20,6 +20,20 @@ Public Class ExcelTests
         Return main
     End Function
 
+    ' Opens the ingredient screen on that row with the given weight in g and a declaration of 5 %
+    ' lead in a fresh work folder.
+    Private Shared Function OpenIngredient(weight As String, folder As String) As A_IngredientInfo
+        Dim main = MainWithRow()
+        Dim sheet = Ctl(Of SheetView)(main, "BasicSpread_Sheet")
+        sheet.Cells(0, 6).Value = weight
+        sheet.Cells(0, 21).Value = Declaration(WorkFolder(folder), "5", "7439-92-1")
+        sheet.Cells(0, 23).Value = "2"
+        Using New Dialogs()
+            Click(main, "btn_IngredientInfo")
+            Return CType(Member(main, "aIngredientInfo"), A_IngredientInfo)
+        End Using
+    End Function
+
     ' Works IMH01 (shown with ShowDialog or Show): clicks one of its buttons once the dialog answerer has
     ' moved on, so the dialogs the button opens are answered in turn.
     Private Shared Function Press(button As String) As Action(Of Form)
@@ -50,15 +64,7 @@ Public Class ExcelTests
     ' temp folder, shows it and closes.
     <Fact>
     Public Sub I9_IngredientInfoOutputOpensWorkbook()
-        Dim main = MainWithRow()
-        Dim sheet = Ctl(Of SheetView)(main, "BasicSpread_Sheet")
-        sheet.Cells(0, 21).Value = Declaration(WorkFolder("i9"), "5", "7439-92-1")
-        sheet.Cells(0, 23).Value = "2"
-        Dim ingredient As A_IngredientInfo
-        Using New Dialogs()
-            Click(main, "btn_IngredientInfo")
-            ingredient = CType(Member(main, "aIngredientInfo"), A_IngredientInfo)
-        End Using
+        Dim ingredient = OpenIngredient("2", "i9")
         Dim written As String
         Using d As New Dialogs()
             Click(ingredient, "mem_IngredientInfoOutput")
@@ -77,6 +83,25 @@ Public Class ExcelTests
             Assert.Equal({"Body", "Case", "2", "g", "7439-92-1", "5", "0.1"}, {"A6", "C6", "H6", "I6", "M6", "N6", "O6"}.Select(Function(c) ws.Cell(c).GetString()).ToArray())
         End Using
         File.Delete(written)
+    End Sub
+
+    ' I9: a product weight of 0 leaves the header's rate to the product weight (H3) blank, and the
+    ' output still reaches IMH01 without a system error.
+    <Fact>
+    Public Sub I9_ZeroProductWeightLeavesTheRateBlank()
+        Dim ingredient = OpenIngredient("0", "i9-zero")
+        Using d As New Dialogs()
+            Click(ingredient, "mem_IngredientInfoOutput")
+            Dim imh = DefaultForm(Of IMH01)()
+            Assert.Empty(d.Messages)
+            Assert.True(imh.Visible)
+            Dim header = CType(Member(imh, "dsExcelOutput"), DataSet).Tables("IAB01Header").Rows(0)
+            Assert.Equal({"0", ""}, {CStr(header(4)), CStr(header(6))})
+            Click(imh, "btn_Cancel")
+        End Using
+        Using New Dialogs(New Action(Of Form)(Sub(f) Click(f, "btn_OK")))
+            Click(ingredient, "btn_BasicInfo")
+        End Using
     End Sub
 
     ' R8: the regulation screen's Excel output fills the regulation template (header at A3, the

@@ -461,10 +461,10 @@ Partial Public Class A_IngredientInfo
             dtbHeader.Rows(0)(C_MASS_TOTAIL) = CommonUtils.convertDecimalNumber(funGetMass(mdtbMassTotail), 1)
 
             ''製品質量に対する材料総計比
-            If Not String.IsNullOrEmpty(Me.P_decWeight) Then
+            If Not String.IsNullOrEmpty(Me.P_decWeight) AndAlso CType(Me.P_decWeight, Decimal) <> 0 Then
                 ' Rate in percent, for example a material total of 250 against a product weight of
-                ' 1000 gives 250 / 1000 * 100 = 25. P_decWeight is a String: a value of "0" throws
-                ' DivideByZeroException, and a non-numeric value fails the Decimal cast.
+                ' 1000 gives 250 / 1000 * 100 = 25. P_decWeight is a String: a weight of 0 leaves the
+                ' rate empty, and a non-numeric value fails the Decimal cast.
                 Dim decTemp As Decimal = funGetMass(mdtbMassTotail) / CType(Me.P_decWeight, Decimal) * 100
                 ' "0.####" keeps at most four decimals before convertDecimalNumber formats the
                 ' value, so 25.123456 becomes "25.1235".
