@@ -240,6 +240,26 @@ Public Class MainScreenTests
         Assert.Equal({3, 4}, found)
     End Sub
 
+    ' B18: Delete on one cell reached with the arrow keys (no selected range) asks AW00015 before
+    ' clearing the weight of a row flagged "1", as a selected range does; OK keeps the weight.
+    <Fact>
+    Public Sub B18_DeleteKeyOnOneCellAsksLikeARangeOnAFlaggedRow()
+        Dim main = LoadMainScreen()
+        main.Show()
+        Dim spread = Ctl(Of FpSpread)(main, "BasicSpread")
+        Dim sheet = Ctl(Of SheetView)(main, "BasicSpread_Sheet")
+        sheet.Cells(0, 6).Value = "2"
+        sheet.Cells(0, 23).Value = "1"
+        ClickCell(spread, 0, 5)
+        Invoke(spread, "OnKeyDown", New KeyEventArgs(Keys.Right))
+        Assert.Equal(0, sheet.SelectionCount)
+        Using d As New Dialogs(DialogResult.OK)
+            Invoke(spread, "OnKeyDown", New KeyEventArgs(Keys.Delete))
+            Assert.Equal({Msg("AW00015")}, d.Messages)
+        End Using
+        Assert.Equal("2", sheet.Cells(0, 6).Value)
+    End Sub
+
     ' B19: ticking an area takes its ID and turns confirmed rows without that area back to
     ' temporary save (AW10042); unticking blanks it; the detail boxes hide and show column groups.
     <Fact>

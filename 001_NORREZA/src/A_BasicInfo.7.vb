@@ -596,8 +596,19 @@ Partial Public Class A_BasicInfo
 
             Else
                 ' The same data-only clear is applied to the single active cell of an unlocked column.
-                If Not BasicSpread_Sheet.Columns(BasicSpread_Sheet.ActiveColumnIndex).Locked Then
-                    BasicSpread_Sheet.ClearRange(BasicSpread_Sheet.ActiveRowIndex, BasicSpread_Sheet.ActiveColumnIndex, 1, 1, True)
+                ' As for a range, a filled cell in column 6 or 7 of a row flagged "1" in column 23 or
+                ' 24 first asks AW00015, and OK keeps the content.
+                Dim intRow As Integer = BasicSpread_Sheet.ActiveRowIndex
+                Dim intCol As Integer = BasicSpread_Sheet.ActiveColumnIndex
+                If Not BasicSpread_Sheet.Columns(intCol).Locked Then
+                    Dim blnKeepFlg As Boolean = False
+                    If (intCol = 6 OrElse intCol = 7) AndAlso Not String.IsNullOrEmpty(BasicSpread_Sheet.Cells(intRow, intCol).Value) Then
+                        If "1".Equals(CStr(BasicSpread_Sheet.Cells(intRow, 23).Value)) OrElse "1".Equals(CStr(BasicSpread_Sheet.Cells(intRow, 24).Value)) Then
+                            'メッセージ表示（数字一覧取込ビューを引き継ぐか)
+                            blnKeepFlg = (CommonUtils.P_FuncMsgDisp("AW00015") = DialogResult.OK)
+                        End If
+                    End If
+                    If Not blnKeepFlg Then BasicSpread_Sheet.ClearRange(intRow, intCol, 1, 1, True)
                 End If
             End If
 
